@@ -1,0 +1,28 @@
+Option Explicit On 
+
+Imports System.Windows.Forms
+
+Namespace LORRALOR
+    Public Class MessageFilter
+        Implements System.Windows.Forms.IMessageFilter
+
+        Private Const WM_KEYDOWN As Integer = &H100
+        Public Event KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+
+        ''' <summary>
+        ''' Returns False by default, so every message, F5 included, still reaches its window.
+        ''' </summary>
+        Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements System.Windows.Forms.IMessageFilter.PreFilterMessage
+            Dim nn As Integer
+            If m.Msg = WM_KEYDOWN Then
+                nn = m.WParam.ToInt32()
+                ' Modifier keys aren't checked, so Shift+F5 or Ctrl+F5 also raises KeyDown.
+                If nn = Keys.F5 Then
+                    RaiseEvent KeyDown(Me, New KeyEventArgs(Keys.F5))
+                End If
+
+            End If
+        End Function
+
+    End Class
+End Namespace
