@@ -70,7 +70,7 @@ Namespace HCC
         Private _CheckMsgText As String
         Public Event CalWithDesignValues_Changed(ByVal sender As Object, ByVal e As EventArgs)
         Private _CalWithDesignValues As Boolean = 0
-        Public Event HCC_PEIKKO_Changed(ByVal sender As Object, ByVal e As EventArgs)
+        Public Event HCC_TELRARIA_Changed(ByVal sender As Object, ByVal e As EventArgs)
         Private _HCC_PEIKKO As Byte = 0
         Public Event CalLinear_Changed(ByVal sender As Object, ByVal e As EventArgs)
         Private _possibleBondLength As Double
@@ -771,13 +771,13 @@ Namespace HCC
                 RaiseEvent CalWithDesignValues_Changed(Me, EventArgs.Empty)
             End Set
         End Property
-        Public Property HCC_PEIKKO() As Byte
+        Public Property HCC_TELRARIA() As Byte
             Get
                 Return _HCC_PEIKKO
             End Get
             Set(ByVal Value As Byte)
                 _HCC_PEIKKO = Value
-                RaiseEvent HCC_PEIKKO_Changed(Me, EventArgs.Empty)
+                RaiseEvent HCC_TELRARIA_Changed(Me, EventArgs.Empty)
             End Set
         End Property
         Public Property CalLinear() As Byte

@@ -7,9 +7,9 @@ Public Class [Global]
   Public Shared Version As String = "1.35"
 #If Not (TotalSim) Then
   ''' <summary>
-  ''' Ends with a backslash so a file name can be appended directly.
+  ''' Ends with the path separator so a file name can be appended directly.
   ''' </summary>
-  Public Shared StartupPath As String = Application.StartupPath & "\"
+  Public Shared StartupPath As String = Application.StartupPath & IO.Path.DirectorySeparatorChar
 #End If
 
   ' The main entry point for the application.

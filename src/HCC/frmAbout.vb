@@ -106,7 +106,7 @@ Public Class frmAbout
 
     Private Sub BtnLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnLog.Click
         Dim fmr As New HDFrame.frmLog
-        fmr.Display(System.Windows.Forms.Application.StartupPath & "\Log\Log-HCC" & _
+        fmr.Display([Global].StartupPath & "Log\Log-HCC" & _
                     HDFrame.Language.Obj.FileExtension)
 
     End Sub

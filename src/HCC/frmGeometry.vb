@@ -391,7 +391,7 @@ Public Class frmGeometry
         End With
         '## Dialog und Orientation-Check
         v = _Graphic.Graphic
-        Return SDlg.Display(v, _Printer) = Windows.Forms.DialogResult.OK
+        Return SDlg.Display(v, _Printer) = System.Windows.Forms.DialogResult.OK
     End Function
     '### BeginPrintEventHandler 
     Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint

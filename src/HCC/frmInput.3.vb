@@ -2,7 +2,6 @@ Imports System.Data.OleDb
 Imports HCCLib
 Imports HDFrame.Controls
 Imports HDFrame.Language
-Imports hcc = HCCLib
 
 Namespace HCC
 

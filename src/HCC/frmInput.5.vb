@@ -348,7 +348,7 @@ Partial Public Class frmInput
 
 	End Sub
 
-	Public Sub RefreshValues() Implements HDFrame.Data.IDataSelectedElementHandling.RefreshValues
+	Public Sub RefreshValues()
 
 		With _DataElement
 			.Position = TextPosition.Text
@@ -525,7 +525,7 @@ Partial Public Class frmInput
 	End Sub
 
 
-	Public Sub RestoreData(ByVal CurrentElement As Data_Element) Implements HDFrame.Data.IDataSelectedElementHandling.RestoreData
+	Public Sub RestoreData(ByVal CurrentElement As Data_Element)
 
 		' The previous element is disposed before being replaced. The form then works on the Clone
 		' result rather than on CurrentElement itself.

@@ -4,7 +4,7 @@ Partial Public Class frmInput
     Implements HDFrame.Data.IDataSelectedElementHandling
 
     ' Die in der FEN-Datei gesetzten Werte in die Tabelle übertragen
-    Public Sub Restore_Values() Implements HDFrame.Data.IDataSelectedElementHandling.Restore_Values
+    Public Sub Restore_Values()
 
         With _DataElement
             Me.TextPosition.Text = .Position

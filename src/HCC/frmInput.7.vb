@@ -36,8 +36,6 @@ Namespace HCC
             End If
         End Sub
 
-        Public Property frmSkizze As frmSkizze
-
         ''' <summary>
         ''' Tab 3 always shows the sketch list box. The other tabs show it only while a bolt is
         ''' selected, so _Calculation must be set whenever frmSkizze is.
@@ -78,7 +76,7 @@ Namespace HCC
 
             Dim d As StructureElement = _DataList.CurrentComponentContains(TextPosition.Text)
             If Not d Is Nothing Then
-                If MessageBox.Show(_msgText(2), _Language.CommentStr, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
+                If MessageBox.Show(_msgText(2), _Language.CommentStr, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = System.Windows.Forms.DialogResult.Yes Then
                     ' RefreshValues must run first so that _DataElement holds the current inputs
                     ' before it is stored.
                     RefreshValues()

@@ -73,16 +73,16 @@ Public Class frmLoadCaseWizard_1
         _Loads.Clear()
 
         ' A stored wizard of another type is dropped, so this dialog starts from its own defaults.
-        If Not TypeOf DataElement.Loads.LoadCombiWizard Is LoadCombi_Wizard_1 Then
-            DataElement.Loads.LoadCombiWizard = Nothing
+        If Not TypeOf CType(DataElement.Loads, LoadBasis).LoadCombiWizard Is LoadCombi_Wizard_1 Then
+            CType(DataElement.Loads, LoadBasis).LoadCombiWizard = Nothing
         End If
 
-        If DataElement.Loads.LoadCombiWizard Is Nothing Then
+        If CType(DataElement.Loads, LoadBasis).LoadCombiWizard Is Nothing Then
             'zum Rechnen eine Instanz erzeugen
-            DataElement.Loads.LoadCombiWizard = New LoadCombi_Wizard_1
+            CType(DataElement.Loads, LoadBasis).LoadCombiWizard = New LoadCombi_Wizard_1
             ' _Wizard refers to the object held by DataElement, so edits made on OK are kept for
             ' the next session.
-            _Wizard = DataElement.Loads.LoadCombiWizard
+            _Wizard = CType(DataElement.Loads, LoadBasis).LoadCombiWizard
             'Default-Werte
             Dim GQ As TSF_GQ
             GQ = New TSF_GQ
@@ -112,7 +112,7 @@ Public Class frmLoadCaseWizard_1
 
         Else
             'wieder die Instanz holen als Zeiger, daher bleiben die Änderungen erhalten
-            _Wizard = DataElement.Loads.LoadCombiWizard
+            _Wizard = CType(DataElement.Loads, LoadBasis).LoadCombiWizard
         End If
         Return MyBase.ShowDialog()
 

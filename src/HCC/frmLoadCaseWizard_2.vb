@@ -127,20 +127,20 @@ Public Class frmLoadCaseWizard_2
 
         ' Any wizard of another type is thrown away, so the DirectCasts below can only meet
         ' LoadCombi_Wizard_2.
-        If TypeOf DataElement.Loads.LoadCombiWizard Is LoadCombi_Wizard_2 Then
+        If TypeOf CType(DataElement.Loads, LoadBasis).LoadCombiWizard Is LoadCombi_Wizard_2 Then
         Else
-            DataElement.Loads.LoadCombiWizard = Nothing
+            CType(DataElement.Loads, LoadBasis).LoadCombiWizard = Nothing
         End If
 
-        If DataElement.Loads.LoadCombiWizard Is Nothing Then
-            DataElement.Loads.LoadCombiWizard = New LoadCombi_Wizard_2
+        If CType(DataElement.Loads, LoadBasis).LoadCombiWizard Is Nothing Then
+            CType(DataElement.Loads, LoadBasis).LoadCombiWizard = New LoadCombi_Wizard_2
             ' With no existing wizard, the dialog edits the new instance already stored on the
             ' element.
-            _Wizard = DirectCast(DataElement.Loads.LoadCombiWizard, HCC.LoadCombi_Wizard_2)
+            _Wizard = DirectCast(CType(DataElement.Loads, LoadBasis).LoadCombiWizard, HCC.LoadCombi_Wizard_2)
         Else
             ' An existing wizard is edited as a clone, so Cancel leaves the element's stored
             ' wizard unchanged.
-            _Wizard = DirectCast(DataElement.Loads.LoadCombiWizard.Clone, LoadCombi_Wizard_2)
+            _Wizard = DirectCast(CType(DataElement.Loads, LoadBasis).LoadCombiWizard.Clone, LoadCombi_Wizard_2)
         End If
 
         Return Me.ShowDialog()
@@ -451,7 +451,7 @@ Public Class frmLoadCaseWizard_2
         Next
 
         ' Cleared here and set again only after all combined loads have been computed.
-        _DataElement.Loads.LoadCombiWizard = Nothing
+        CType(_DataElement.Loads, LoadBasis).LoadCombiWizard = Nothing
 
         _Wizard.TSF.Clear()
 
@@ -462,7 +462,7 @@ Public Class frmLoadCaseWizard_2
 
         If Not CreateLoads() Then
         Else 
-            _DataElement.Loads.LoadCombiWizard = _Wizard.Clone
+            CType(_DataElement.Loads, LoadBasis).LoadCombiWizard = _Wizard.Clone
             _Wizard = Nothing
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()

@@ -492,8 +492,8 @@ Partial Class frmMain
 
   Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     ' Language and help paths are set up before Load_Setting, which switches the language.
-    Language.Obj.Init(System.Windows.Forms.Application.StartupPath & "\Language\", "Language-HCC")
-    Language.Obj.InitHelp(System.Windows.Forms.Application.StartupPath & "\Help\", "HLPHCC")
+    Language.Obj.Init([Global].StartupPath & "Language\", "Language-HCC")
+    Language.Obj.InitHelp([Global].StartupPath & "Help\", "HLPHCC")
     wProjectExplorer.Language = _Language
 
     Call Load_Setting()
@@ -882,7 +882,7 @@ Partial Class frmMain
   Private Sub mnuHCCLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHCCLog.Click
     Dim oLog As New HDFrame.frmLog
     ' The log file name depends on the current language's file extension.
-    oLog.Display(System.Windows.Forms.Application.StartupPath & "\Log\Log-HCC" & Language.Obj.FileExtension)
+    oLog.Display([Global].StartupPath & "Log\Log-HCC" & Language.Obj.FileExtension)
   End Sub
 
   Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNew.Click
@@ -1301,9 +1301,9 @@ Partial Class frmMain
   End Sub
 
   Private Sub mnuRegistration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRegistration.Click
-    Dim frm As frmRegistration
+    Dim frm As frmSplashRegistration
 
-    frm = New frmRegistration
+    frm = New frmSplashRegistration
     frm.ShowDialog()
   End Sub
 End Class

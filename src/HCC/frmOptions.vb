@@ -92,12 +92,12 @@ Public Class frmOptions
         _Calculation.CharacteristicFactor = CDbl(TSF_NumEdit.Value)
         _Calculation.UnCrackedConcrete = (CB_crackedConcrete.SelectedIndex = 1)
 
-        DialogResult = Windows.Forms.DialogResult.OK
+        DialogResult = System.Windows.Forms.DialogResult.OK
         Close()
     End Sub
 
     Private Sub Btn_Cancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click
-        DialogResult = Windows.Forms.DialogResult.Cancel
+        DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
 
     Private Sub frmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

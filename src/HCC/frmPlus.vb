@@ -37,7 +37,7 @@ Public Class frmPlus
             CB_CalWithDesignValues.Text = CB_CalWithDesignValues.Items.Item(1).ToString
         End If
 
-        If _Calculation.HCC_PEIKKO = 0 Then
+        If _Calculation.HCC_TELRARIA = 0 Then
             RBtn_HCC.Checked = True
         Else
             RBtn_PEIKKO.Checked = True
@@ -58,9 +58,9 @@ Public Class frmPlus
         _Calculation.CalWithDesignValues = (CB_CalWithDesignValues.SelectedIndex = 0)
 
         If RBtn_PEIKKO.Checked Then
-            _Calculation.HCC_PEIKKO = 1
+            _Calculation.HCC_TELRARIA = 1
         Else
-            _Calculation.HCC_PEIKKO = 0
+            _Calculation.HCC_TELRARIA = 0
         End If
 
         If RBtn_linear.Checked Then

@@ -1,4 +1,5 @@
 Imports HCCLib
+Imports HDFrame
 Imports SellaVia
 
 Namespace HCC
@@ -245,12 +246,12 @@ Partial Public Class frmResult
             ' Table columns 2 to 9 take status indices 0 to 7. Column 0 holds the row number and
             ' column 1 the reinforcement.
             For col = 1 To 8
-                Table.TextMatrix(g, r, col + 1, SelectedBoltResults.Status.Item(r - 1, col - 1).ToString("0") & " %")
+                Table.TextMatrix(g, r, col + 1, SelectedBoltResults.Status.Item(r - 1)(col - 1).ToString("0") & " %")
             Next col
             ' Table columns 10 to 12 take status indices 9 to 11, skipping index 8 as the status
             ' boxes do.
             For col = 9 To Table.Cols - 2
-                Table.TextMatrix(g, r, col + 1, SelectedBoltResults.Status.Item(r - 1, col).ToString("0") & " %")
+                Table.TextMatrix(g, r, col + 1, SelectedBoltResults.Status.Item(r - 1)(col).ToString("0") & " %")
             Next col
         Next r
 

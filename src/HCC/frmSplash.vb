@@ -99,7 +99,7 @@ Public Class frmSplash
 
 #Region " SoftReg "
     Private Sub DockWinInControl(ByVal wForm As Form, ByVal Cont As Control)
-        wForm.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        wForm.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         ' A Form must stop being top level before it can be added to another control's Controls.
         wForm.TopLevel = False
         wForm.Dock = DockStyle.Fill

@@ -12,8 +12,8 @@ Public Class frmPlusFree
         username = username.Substring(username.IndexOf("\") + 1)
         encoding = New System.Text.ASCIIEncoding()
         ' Both sides are upper-cased, so the code matches regardless of case.
-        If TextBox1.Text.ToUpper = username.ToUpper + "-" + encoding.GetString(LORRALORPlus.Obj.Key).ToUpper Then
-            LORRALORPlus.Obj.Active = Rbt_free.Checked
+        If TextBox1.Text.ToUpper = username.ToUpper + "-" + encoding.GetString(HCCPlus.Obj.Key).ToUpper Then
+            HCCPlus.Obj.Active = Rbt_free.Checked
         End If
         Me.Close()
     End Sub

@@ -15,7 +15,7 @@ Namespace LORRALOR
 		End Sub
 
 #Region " Members "
-		Private WithEvents _Calculation As CalLORRALOR
+		Private WithEvents _Calculation As CalHCC
 		Private WithEvents _Language As HDFrame.Language = HDFrame.Language.Obj
 		Private _bkBitmap As Bitmap
 		Private _txtData(6) As String

@@ -1,0 +1,126 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program the way Sub Main does, behind its licence check: the licence stand-in
+''' refuses, so the splash keeps Start hidden and shows its registration panel; the test presses
+''' Start itself. Message boxes and other modal dialogs are answered by a timer, and their texts are
+''' kept in Shown. All of it runs on one UI thread of its own: the tests hand their bodies to OnUi.
+''' </summary>
+Friend Module AppHost
+  Public ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
+  ''' <summary>Texts of the message boxes shown since the last Reset, in order.</summary>
+  Public ReadOnly Shown As New List(Of String)
+  ''' <summary>The answers the next message boxes get; OK (or the first button) when empty.</summary>
+  Public ReadOnly Answers As New Queue(Of DialogResult)
+  ''' <summary>Called with each other modal form once it is shown; closes it when it returns True.</summary>
+  Public OnDialog As Func(Of Form, Boolean)
+
+  Private WithEvents _Watch As Timer
+  Private _Main As frmMain
+  Private ReadOnly _Work As New Concurrent.BlockingCollection(Of Action)
+
+  Sub New()
+    Dim home As String = IO.Path.Combine(IO.Path.GetTempPath, "hcc-tests-" & Process.GetCurrentProcess.Id)
+    Environment.SetEnvironmentVariable("HOME", home)
+    Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", IO.Path.Combine(home, ".config"))
+    [Global].StartupPath = Folder
+    Dim ui As New Threading.Thread(AddressOf UiLoop) With {.IsBackground = True}
+    ui.SetApartmentState(Threading.ApartmentState.STA)
+    ui.Start()
+  End Sub
+
+  Private Sub UiLoop()
+    _Watch = New Timer With {.Interval = 100}
+    _Watch.Start()
+    Do
+      Dim work As Action = Nothing
+      If _Work.TryTake(work, 10) Then work() Else Application.DoEvents()
+    Loop
+  End Sub
+
+  ''' <summary>Runs a test's body on the UI thread and hands its failure back.</summary>
+  Public Sub OnUi(ByVal body As Action)
+    Dim failure As Exception = Nothing
+    Dim done As New Threading.ManualResetEventSlim
+    _Work.Add(Sub()
+                Try
+                  body()
+                Catch ex As Exception
+                  failure = ex
+                End Try
+                done.Set()
+              End Sub)
+    If Not done.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("The UI thread did not finish the test.")
+    If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+  End Sub
+
+  ''' <summary>The main window, opened once and shared by the tests, as the program has one.</summary>
+  Public Function MainWindow() As frmMain
+    If _Main Is Nothing OrElse _Main.IsDisposed Then
+      _Main = New frmMain
+      _Main.Show()
+      Pump()
+    End If
+    Reset()
+    Return _Main
+  End Function
+
+  Public Sub Reset()
+    Shown.Clear()
+    Answers.Clear()
+    OnDialog = Nothing
+  End Sub
+
+  ''' <summary>Lets the message loop run for the given time.</summary>
+  Public Sub Pump(Optional ByVal ms As Integer = 300)
+    Dim until As DateTime = DateTime.Now.AddMilliseconds(ms)
+    Do
+      Application.DoEvents()
+      Threading.Thread.Sleep(10)
+    Loop While DateTime.Now < until
+  End Sub
+
+  ''' <summary>Reads a field of an object, private ones and WithEvents ones too.</summary>
+  Public Function Field(Of T)(ByVal o As Object, ByVal name As String) As T
+    Const all As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+    Dim fld As FieldInfo = If(o.GetType.GetField(name, all), o.GetType.GetField("_" & name, all))
+    Return CType(fld.GetValue(o), T)
+  End Function
+
+  ''' <summary>Calls a method of an object, private ones too, e.g. a button's Click handler.</summary>
+  Public Function Invoke(ByVal o As Object, ByVal name As String, ParamArray args() As Object) As Object
+    Return o.GetType.GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)
+  End Function
+
+  ''' <summary>Clicks a menu item through its Click handlers, as the user does.</summary>
+  Public Sub Click(ByVal item As MenuItem)
+    item.PerformClick()
+    Pump()
+  End Sub
+
+  Private Sub _Watch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _Watch.Tick
+    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+      If TypeOf f Is frmSplash AndAlso f.Visible Then
+        ' The licence stand-in refuses, so Start is hidden: the test presses it itself. Each answer
+        ' is posted, so that a dialog it opens does not stop this timer.
+        f.BeginInvoke(New Action(Sub() Invoke(f, "Button1_Click", f, EventArgs.Empty)))
+      ElseIf f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
+        Shown.Add(MessageText(f))
+        Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK)
+        Dim button As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer)
+        If button Is Nothing Then button = f.Controls.OfType(Of Button).First
+        f.BeginInvoke(New Action(AddressOf button.PerformClick))
+      ElseIf f.Modal AndAlso OnDialog IsNot Nothing AndAlso f.Visible Then
+        Dim handler As Func(Of Form, Boolean) = OnDialog
+        f.BeginInvoke(New Action(Sub() If handler(f) Then f.Close()))
+      End If
+    Next
+  End Sub
+
+  Private Function MessageText(ByVal f As Form) As String
+    Dim fld As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+    Return If(fld Is Nothing, f.Text, CStr(fld.GetValue(f)))
+  End Function
+End Module
