@@ -615,11 +615,11 @@ Public Class Status
 
     Public Sub Load(ByVal FileName As String)
 
-        ' The list is cleared first, so a missing file leaves it empty. In that case GetSumStatus
-        ' and Change are not run.
+        ' The list is cleared first, so a missing file leaves it empty and failed. In that case
+        ' GetSumStatus and Change are not run.
         Me.Clear()
 
-        If System.IO.File.Exists(FileName) = False Then Exit Sub
+        If System.IO.File.Exists(FileName) = False Then _SumStatus = False : Exit Sub
 
         Dim pFile As System.IO.StreamReader
         Dim Bolt_Status As Bolt_Status

@@ -993,9 +993,9 @@ Namespace HCC
             MSGnr = _msgList.Errors.Count
 
             _CheckMsgText = ""
-            ' Single-line If/Else: g_min is 50 only when both KoSta <= 2 and the bolt type value
-            ' is below 5, and 60 otherwise.
-            If _KoSta <= 2 And _Bolzen_Typ < 5 Then g_min = 50 Else g_min = 60
+            ' Single-line If/Else: g_min is 50 for H and S up to size 30, and 60 otherwise, as the
+            ' offset Rand of the coordinates in ClassCalculation.
+            If _KoSta <= 2 And Not BName.EndsWith("39") Then g_min = 50 Else g_min = 60
             g_min = g_min + _deltaCover
             r_0 = 0
             If _Stu_b < 0.01 Then
@@ -1748,8 +1748,8 @@ Namespace HCC
                     Value(j) = ""
                 Next
 
-                ' Unlike g_min in check_ab_ar, this offset depends on the pass number: the fifth
-                ' size always gets 60, plus deltaCover.
+                ' As g_min in check_ab_ar, this offset depends on the size: the fifth size always
+                ' gets 60, plus deltaCover.
                 If _KoSta <= 2 And i < 5 Then Rand = 50 Else Rand = 60
                 Rand = Rand + _deltaCover
                 ' Coordinates are measured from one corner with Rand as the offset from each face.

@@ -467,10 +467,11 @@ Partial Public Class frmInput
             ElseIf Me.RadioButton12.Checked = True Then
                 .Bolzen_Typ = eBolzenTyp.HAB_MS
             End If
-            ' The same bolt text goes to the name and to both the MON and END status.
+            ' The same bolt text goes to the name and to both the MON and END status; the solver
+            ' computes "HAB MH30(36)" as the HAB MH36 it is written under.
             .Bolzen_Name = cb_HCCType.Text
-            .Status_MON.SelectBolt = cb_HCCType.Text
-            .Status_END.SelectBolt = cb_HCCType.Text
+            .Status_MON.SelectBolt = cb_HCCType.Text.Replace("30(36)", "36")
+            .Status_END.SelectBolt = cb_HCCType.Text.Replace("30(36)", "36")
 
             If Me.rd_Rhb_none.Checked = True Then .Bew_Zug = 0
             If Me.rd_Rhb_d12.Checked = True Then .Bew_Zug = 1

@@ -77,7 +77,7 @@ Partial Public Class frmMessage
       Next
       For i = 0 To _msgList.Warning.Count - 1
         lvi = New ListViewItem(_msgList.Warning(i).Text, 2)
-        If _msgList.Warning(i).ID < 0 Then _
+        If _msgList.Warning(i).ID > 0 Then _
         lvi.SubItems.Add(_msgList.Warning(i).ID.ToString)
         .Items.Add(lvi)
       Next
