@@ -201,6 +201,8 @@ Partial Class frmMain
 
     ' CType of a stored string to Integer throws if the setting is not numeric. The current size
     ' is the default when the key is absent.
+    ' A stored position is kept only with Manual: Mono centres the window after Load otherwise.
+    If Setting.GetValue("MainForm", "Left", Nothing) IsNot Nothing Then Me.StartPosition = FormStartPosition.Manual
     Me.Left = CType(Setting.GetValue("MainForm", "Left", Me.Left), Integer)
     Me.Top = CType(Setting.GetValue("MainForm", "Top", Me.Top), Integer)
     Me.Height = CType(Setting.GetValue("MainForm", "Height", Me.Size.Height), Integer)
@@ -1304,6 +1306,7 @@ Partial Class frmMain
     Dim frm As frmSplashRegistration
 
     frm = New frmSplashRegistration
+    frm.SetLanguage()
     frm.ShowDialog()
   End Sub
 End Class

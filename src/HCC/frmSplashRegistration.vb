@@ -111,7 +111,8 @@ Public Class frmSplashRegistration
 
     Private Sub CancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
      Handles CancelBtn.Click
-
+        ' Opened as a dialog from Extras > Registrierung, Cancel only closes it.
+        If Me.Modal Then Me.Close() : Return
         Application.Exit()
         ' Application.Exit only asks open forms to close and returns, so Environment.Exit(0) ends
         ' the process at once and no startup code after this dialog runs.
@@ -128,7 +129,6 @@ Public Class frmSplashRegistration
             OnUnLock()
             Me.Close()
         Else
-            ' Until SetLanguage has run this entry is Nothing and the box shows no text.
             MessageBox.Show(_msgText(1))
         End If
     End Sub ' UnLockButton_Click
