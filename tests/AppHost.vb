@@ -109,7 +109,7 @@ Friend Module AppHost
       ElseIf f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
         Shown.Add(MessageText(f))
         Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK)
-        Dim button As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer)
+        Dim button As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer OrElse b.Text = answer.ToString)   ' Mono's buttons have only a text
         If button Is Nothing Then button = f.Controls.OfType(Of Button).First
         f.BeginInvoke(New Action(AddressOf button.PerformClick))
       ElseIf f.Modal AndAlso OnDialog IsNot Nothing AndAlso f.Visible Then
