@@ -18,6 +18,8 @@ Friend Module AppHost
   Public OnDialog As Func(Of Form, Boolean)
 
   Private WithEvents _Watch As Timer
+  ''' <summary>The dialogs answered already: each gets one answer, even before its answer has run.</summary>
+  Private ReadOnly _Answered As New HashSet(Of Form)
   Private _Main As frmMain
   Private ReadOnly _Work As New Concurrent.BlockingCollection(Of Action)
 
@@ -102,19 +104,22 @@ Friend Module AppHost
 
   Private Sub _Watch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _Watch.Tick
     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-      If TypeOf f Is frmSplash AndAlso f.Visible Then
+      If Not f.Visible OrElse Not _Answered.Add(f) Then Continue For
+      If TypeOf f Is frmSplash Then
         ' The licence stand-in refuses, so Start is hidden: the test presses it itself. Each answer
         ' is posted, so that a dialog it opens does not stop this timer.
         f.BeginInvoke(New Action(Sub() Invoke(f, "Button1_Click", f, EventArgs.Empty)))
-      ElseIf f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
+      ElseIf f.GetType.Name = "MessageBoxForm" Then
         Shown.Add(MessageText(f))
         Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK)
         Dim button As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer OrElse b.Text = answer.ToString)   ' Mono's buttons have only a text
         If button Is Nothing Then button = f.Controls.OfType(Of Button).First
-        f.BeginInvoke(New Action(AddressOf button.PerformClick))
-      ElseIf f.Modal AndAlso OnDialog IsNot Nothing AndAlso f.Visible Then
+        f.BeginInvoke(New Action(Sub() If f.Visible Then button.PerformClick()))
+      ElseIf f.Modal AndAlso OnDialog IsNot Nothing Then
         Dim handler As Func(Of Form, Boolean) = OnDialog
-        f.BeginInvoke(New Action(Sub() If handler(f) Then f.Close()))
+        f.BeginInvoke(New Action(Sub() If f.Visible AndAlso handler(f) Then f.Close()))
+      Else
+        _Answered.Remove(f)
       End If
     Next
   End Sub
