@@ -25,7 +25,7 @@ Friend Module AppHost
     Dim home As String = IO.Path.Combine(IO.Path.GetTempPath, "hcc-tests-" & Process.GetCurrentProcess.Id)
     Environment.SetEnvironmentVariable("HOME", home)
     Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", IO.Path.Combine(home, ".config"))
-    [Global].StartupPath = Folder
+    [Global].StartupPath = Folder.TrimEnd("/"c, "\"c) & IO.Path.DirectorySeparatorChar
     Dim ui As New Threading.Thread(AddressOf UiLoop) With {.IsBackground = True}
     ui.SetApartmentState(Threading.ApartmentState.STA)
     ui.Start()

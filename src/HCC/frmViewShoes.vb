@@ -122,8 +122,9 @@ Partial Public Class frmViewShoes
     ClearViews()
     _AllShoesVisible = False
     ' _AllShoesVisible is cleared first so that resetting the current cell to row 0, column 0
-    ' cannot trigger a redraw through DataGrid1_CurrentCellChanged.
-    DataGrid1.CurrentCell = New DataGridCell()
+    ' cannot trigger a redraw through DataGrid1_CurrentCellChanged. Mono's DataGrid throws on an
+    ' unbound or empty grid, hence the check.
+    If DataGrid1.DataSource IsNot Nothing AndAlso ShoesGeoData.Obj.Dv.Count > 0 Then DataGrid1.CurrentCell = New DataGridCell()
 
     ' Only leaf nodes tagged "Bolt" are drawn, and they are drawn by their node text, for example
     ' "HAB H16". The root and folder nodes have no tag and fall through to the last branch.
@@ -131,6 +132,8 @@ Partial Public Class frmViewShoes
       Dim xyz As Integer = e.Node.Parent.Index
       xyz = e.Node.Index
       RefreshView(e.Node.Text)
+      ' The view now holds this shoe alone, so an edit in the grid redraws row 0.
+      _CurrentRow = 0
     ElseIf Convert.ToString(e.Node.Tag) = "ALL" Then
       ShoesGeoData.Obj.Init("")
       _AllShoesVisible = True

@@ -1,6 +1,7 @@
 ' Stand-in for the maker's ViewGraphic library (not available): dimension lines and angle dimensions.
 ' A dimension line measures from the start to the end point and lies Height drawing units to the right
-' of that direction (below a chain drawn left to right, right of a chain drawn upwards).
+' of that direction (below a chain drawn left to right, right of a chain drawn upwards). Its text is
+' centred, or with DL_TextAlign Left/Right flush with the start/end of the line.
 Imports System.Drawing.Drawing2D
 
 Namespace ViewGraphic
@@ -125,11 +126,11 @@ Namespace ViewGraphic
       Dim px, py As Double, hA As StringAlignment = StringAlignment.Center
       Select Case TextAlign
         Case DL_TextAlign.Left
-          px = _P1.X + nx * h - ux * gap : py = _P1.Y + ny * h - uy * gap
-          hA = If(flip, StringAlignment.Near, StringAlignment.Far)
-        Case DL_TextAlign.Right
-          px = _P2.X + nx * h + ux * gap : py = _P2.Y + ny * h + uy * gap
+          px = _P1.X + nx * h + ux * gap : py = _P1.Y + ny * h + uy * gap
           hA = If(flip, StringAlignment.Far, StringAlignment.Near)
+        Case DL_TextAlign.Right
+          px = _P2.X + nx * h - ux * gap : py = _P2.Y + ny * h - uy * gap
+          hA = If(flip, StringAlignment.Near, StringAlignment.Far)
         Case Else
           px = (_P1.X + _P2.X) / 2 + nx * h : py = (_P1.Y + _P2.Y) / 2 + ny * h
       End Select
@@ -161,7 +162,10 @@ Namespace ViewGraphic
       Dim ang As Double, flip As Boolean, vA As StringAlignment
       TextFrame(ux, uy, nx, ny, ang, flip, vA)
       Dim g As Double = w.TextHeight * 0.3
-      w.Text((_P1.X + _P2.X) / 2 + nx * (h + g), (_P1.Y + _P2.Y) / 2 + ny * (h + g), Caption, ang, StringAlignment.Center, vA)
+      Dim t0 As Double = If(TextAlign = DL_TextAlign.Left, g, If(TextAlign = DL_TextAlign.Right, Length - g, Length / 2))
+      Dim hA As StringAlignment = If(TextAlign = DL_TextAlign.Center, StringAlignment.Center, _
+                                     If((TextAlign = DL_TextAlign.Left) Xor flip, StringAlignment.Near, StringAlignment.Far))
+      w.Text(_P1.X + ux * t0 + nx * (h + g), _P1.Y + uy * t0 + ny * (h + g), Caption, ang, hA, vA)
     End Sub
   End Class
 

@@ -205,9 +205,11 @@ Namespace ViewGraphic
     Friend Shared Function PageArea(ByVal Printer As HDFrame.Print_PHYSICAL) As RectangleF
       If Printer IsNot Nothing AndAlso Printer.PrintDocument IsNot Nothing AndAlso Not Printer.InvalidPrinterException Then
         Dim ps As Printing.PageSettings = Printer.PrintDocument.DefaultPageSettings
-        Dim b As Rectangle = ps.Bounds
+        ' From the paper, as Mono's PageSettings.Bounds leaves out the margins already.
+        Dim w As Integer = ps.PaperSize.Width, h As Integer = ps.PaperSize.Height
+        If ps.Landscape Then w = ps.PaperSize.Height : h = ps.PaperSize.Width
         Dim m As Printing.Margins = ps.Margins
-        Return New RectangleF(m.Left * 0.254F, m.Top * 0.254F, (b.Width - m.Left - m.Right) * 0.254F, (b.Height - m.Top - m.Bottom) * 0.254F)
+        Return New RectangleF(m.Left * 0.254F, m.Top * 0.254F, (w - m.Left - m.Right) * 0.254F, (h - m.Top - m.Bottom) * 0.254F)
       End If
       If Printer IsNot Nothing Then Return Printer.ClientBound
       Return New RectangleF(20, 20, 170, 257)

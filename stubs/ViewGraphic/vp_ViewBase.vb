@@ -409,7 +409,7 @@ Namespace ViewGraphic
       Using sf As New StringFormat, b As New SolidBrush(Color.Black)
         sf.Alignment = hAlign
         sf.LineAlignment = vAlign
-        dc.G.DrawString(s, f, b, 0, 0, sf)
+        HDFrame.PageFrame.DrawText(dc.G, s, f, b, RectangleF.Empty, sf)   ' right size and place on Mono's printer pages too
       End Using
       dc.G.Restore(state)
     End Sub
