@@ -1,6 +1,6 @@
 ' Stand-in for the maker's ViewGraphic library (not available): frmViewEdit, the viewer window of a
 ' vp_Picture. ViewBox shows Picture; ToolBar1 buttons: 0 zoom window, 1 zoom all, 2 zoom +, 3 zoom -,
-' 4 separator, 5 print (scale dialog, preview, through Printer), 6 copy, 7 save as GIF, 8 save as DXF.
+' 4 separator, 5 print (scale dialog, then to the printer of Printer), 6 copy, 7 save as GIF, 8 save as DXF.
 ' Closing only hides the window unless DoClose is set.
 Imports System.Drawing.Printing
 
@@ -88,10 +88,7 @@ Namespace ViewGraphic
       If _Printer Is Nothing OrElse _Printer.InvalidPrinterException Then Exit Sub
       _Printer.SetMarginBounds(PrintDocument1)
       If New frmPrintScale().Display(_Picture, _Printer) <> DialogResult.OK Then Exit Sub
-      Using prev As New PrintPreviewDialog
-        prev.Document = PrintDocument1
-        prev.ShowDialog(Me)
-      End Using
+      PrintDocument1.Print()
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
