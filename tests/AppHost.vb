@@ -25,7 +25,7 @@ Friend Module AppHost
     Dim home As String = IO.Path.Combine(IO.Path.GetTempPath, "hcc-tests-" & Process.GetCurrentProcess.Id)
     Environment.SetEnvironmentVariable("HOME", home)
     Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", IO.Path.Combine(home, ".config"))
-    [Global].StartupPath = Folder
+    [Global].StartupPath = Folder.TrimEnd("/"c, "\"c) & IO.Path.DirectorySeparatorChar
     Dim ui As New Threading.Thread(AddressOf UiLoop) With {.IsBackground = True}
     ui.SetApartmentState(Threading.ApartmentState.STA)
     ui.Start()
@@ -109,7 +109,8 @@ Friend Module AppHost
       ElseIf f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
         Shown.Add(MessageText(f))
         Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK)
-        Dim button As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer)
+        ' Mono's buttons are known by their text ("No" there carries DialogResult Cancel)
+        Dim button As Button = If(f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = answer.ToString), f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer))
         If button Is Nothing Then button = f.Controls.OfType(Of Button).First
         f.BeginInvoke(New Action(AddressOf button.PerformClick))
       ElseIf f.Modal AndAlso OnDialog IsNot Nothing AndAlso f.Visible Then

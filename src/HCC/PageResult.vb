@@ -842,6 +842,14 @@ Public Class PageResult
       End If
     End With
   End Sub
+  ''' <summary>Draws img into r with the colours of ia. Mono places DrawImage with ImageAttributes in device units, whatever the PageUnit: a recoloured copy is drawn instead.</summary>
+  Private Sub DrawImage(ByVal g As Graphics, ByVal img As Image, ByVal r As Rectangle, ByVal ia As ImageAttributes)
+    Dim copy As New Bitmap(img.Width, img.Height)
+    Using gc As Graphics = Graphics.FromImage(copy)
+      gc.DrawImage(img, New Rectangle(0, 0, img.Width, img.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ia)
+    End Using
+    g.DrawImage(copy, r.X, r.Y, r.Width, r.Height)
+  End Sub
   ''' <summary>
   ''' Prints the input section: title, system image, geometry, loads, steel position, bolt type,
   ''' reinforcement and load tables.
@@ -880,7 +888,7 @@ Public Class PageResult
 
           Dim _ImageAttrib As New ImageAttributes
           _ImageAttrib.SetColorMatrix(_ColorMatrix)
-          g.DrawImage(img, ZiTextFenster, 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, _ImageAttrib)
+          DrawImage(g, img, ZiTextFenster, _ImageAttrib)
           img.Dispose()
 
           .Row -= 1
@@ -1001,7 +1009,7 @@ Public Class PageResult
           ' Uses the matrix set for the system image above, so the black-and-white option applies
           ' here too.
           _ImageAttrib.SetColorMatrix(_ColorMatrix)
-          g.DrawImage(img, zT, 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, _ImageAttrib)
+          DrawImage(g, img, zT, _ImageAttrib)
           img.Dispose()
         End If
 

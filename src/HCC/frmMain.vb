@@ -821,10 +821,13 @@ Partial Class frmMain
         ' Printing starts at the first requested page by moving the frame's page counter there.
         _PageFrame.Page = PrintDialog1.PrinterSettings.FromPage
       End If
+      ' Mono's preview controls leave their preview controller on the document: print to the printer again.
+      PrintDocument1.PrintController = New StandardPrintController
       PrintDocument1.Print()
       oSet = PrintDialog1.PrinterSettings
       With oSet
-        ' The range is reset after printing, so the next dialog again shows all pages.
+        ' The range is reset after printing, so the next dialog and the preview again show all pages.
+        .PrintRange = PrintRange.AllPages
         .FromPage = .MinimumPage
         .ToPage = .MaximumPage
       End With
@@ -918,23 +921,24 @@ Partial Class frmMain
   Private Sub mnuPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPageSetting.Click
     Dim PageSetupDialog1 As New System.Windows.Forms.PageSetupDialog
     PageSetupDialog1.Document = Me.PrintDocument1
+    PageSetupDialog1.EnableMetric = True
     If Not Me.PrintDocument1.DefaultPageSettings.Landscape Then
       With PageSetupDialog1.PageSettings.Margins
-        ' Stored margins are multiplied by 10 before they go to the dialog, e.g. the default left
-        ' margin of 25 is passed as 250.
-        .Left = _Printer.Margins.Left * 10
-        .Right = _Printer.Margins.Right * 10
-        .Top = _Printer.Margins.Top * 10
-        .Bottom = _Printer.Margins.Bottom * 10
+        ' Stored margins (mm) go to the dialog in hundredths of an inch, e.g. the default left
+        ' margin of 25 is passed as 98; EnableMetric lets the dialog show them in mm.
+        .Left = _Printer.Margins.Left / 0.254
+        .Right = _Printer.Margins.Right / 0.254
+        .Top = _Printer.Margins.Top / 0.254
+        .Bottom = _Printer.Margins.Bottom / 0.254
       End With
     Else
       With PageSetupDialog1.PageSettings.Margins
         ' The stored margins are kept in portrait terms, so in landscape they are rotated: stored
         ' Top feeds the dialog's Left, Bottom feeds Right, Right feeds Top and Left feeds Bottom.
-        .Left = _Printer.Margins.Top * 10
-        .Right = _Printer.Margins.Bottom * 10
-        .Top = _Printer.Margins.Right * 10
-        .Bottom = _Printer.Margins.Left * 10
+        .Left = _Printer.Margins.Top / 0.254
+        .Right = _Printer.Margins.Bottom / 0.254
+        .Top = _Printer.Margins.Right / 0.254
+        .Bottom = _Printer.Margins.Left / 0.254
       End With
     End If
 

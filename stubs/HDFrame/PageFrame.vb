@@ -109,9 +109,9 @@ Namespace HDFrame
       End Get
     End Property
 
-    ''' <summary>Goes to the first row of the next page (no move when already at the top of a page).</summary>
+    ''' <summary>Goes to the first row of the next page, also from the top of a page (what was drawn there does not move the cursor).</summary>
     Public Sub NewPage()
-      If RowOnPage > 0 Then _Row = PageOfRow(_Row) * RowsPerPage + 1
+      _Row = PageOfRow(_Row) * RowsPerPage + 1
       _X = ClientBound.Left
     End Sub
 
@@ -262,6 +262,8 @@ Namespace HDFrame
     Public Sub Draw(ByVal g As Graphics, ByVal Page As String, ByVal Caption As String)
       _Row = 1
       _X = ClientBound.Left
+      ' Mono hands the same printer Graphics to every page: the body clip of the page before must not cut this frame.
+      g.ResetClip()
       Dim state As Drawing2D.GraphicsState = g.Save
       g.PageUnit = GraphicsUnit.Millimeter
       g.PageScale = 1
