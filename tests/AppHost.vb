@@ -112,7 +112,8 @@ Friend Module AppHost
       ElseIf f.GetType.Name = "MessageBoxForm" Then
         Shown.Add(MessageText(f))
         Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK)
-        Dim button As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer OrElse b.Text = answer.ToString)   ' Mono's buttons have only a text
+        ' Mono's buttons are known by their text ("No" there carries DialogResult Cancel)
+        Dim button As Button = If(f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = answer.ToString), f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer))
         If button Is Nothing Then button = f.Controls.OfType(Of Button).First
         f.BeginInvoke(New Action(Sub() If f.Visible Then button.PerformClick()))
       ElseIf f.Modal AndAlso OnDialog IsNot Nothing Then
