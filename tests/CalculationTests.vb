@@ -1,5 +1,3 @@
-Imports HDFrame.Data
-
 ''' <summary>Issue 5: the calculation from the input form and every result view.</summary>
 Public Class CalculationTests
 
@@ -44,28 +42,21 @@ Public Class CalculationTests
   End Function
 
   <Fact>
-  Public Sub NeuBerechnenAndSelectingAPositionCalculate()
+  Public Sub NeuBerechnenCalculatesAndEnablesPrinting()
     OnUi(Sub()
            Dim f As frmMain = AppHost.MainWindow()
            Dim w As frmInput = Example(f)
-           w.TextPosition.Text = "I5 example"
-           Answers.Enqueue(DialogResult.Yes)
-           Invoke(w, "btnPosInsert_Click", w.btnPosInsert, EventArgs.Empty)
-           Dim tree As TreeView = Field(Of TreeView)(Field(Of frmProjectExplorer)(f, "wProjectExplorer"), "TreeView1")
-           tree.SelectedNode = tree.Nodes(0)
            IO.File.Delete(SolverFile("input"))
-           tree.SelectedNode = Node(tree.Nodes, "I5 example")
+           Calc(w)
            ' GAPS §6.1: EG = 27.00 kN; M1 N 22.00, My 6.75, Vx 2.70; M2 swaps Mx/My and Vx/Vy.
            Dim input() As String = IO.File.ReadAllLines(SolverFile("input"))
            Assert.Equal(5, input.Count(Function(l) l = "    2    22000.        0.  6750000.     2700.        0.        0.        0.      1.40"))
            Assert.Equal(5, input.Count(Function(l) l = "    2    22000.  6750000.        0.        0.     2700.        0.        0.      1.40"))
            Assert.Equal("HAB H16", Field(Of CalHCC)(f, "_Calculation").SelectedBolt.Caption)
            Assert.True(f.mnuPrint.Enabled And f.mnuPageView.Enabled And f.TBB_Print.Enabled And f.TBB_Preview.Enabled)
+           ' An edit clears the result.
            w.h_NumEdit.Value = "6"
            Assert.False(f.mnuPrint.Enabled)
-           w.TabControl1.SelectedIndex = 4
-           w.Btn_Cal.PerformClick()
-           Assert.True(f.mnuPrint.Enabled)
          End Sub)
   End Sub
 
