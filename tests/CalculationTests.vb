@@ -90,8 +90,8 @@ Public Class CalculationTests
            Calc(w)
            Assert.Equal(1, Shown.Count)
            Assert.Equal("1001 1002", IDs(f))
-           ' Without the end-state solver no bolt passes, and its files are missing.
-           Example(f)
+           ' Without the end-state solver its files are missing: no bolt passes, even after a passing run.
+           Calc(Example(f))
            IO.File.Move(SolverFile("dblw-end.exe"), SolverFile("dblw-end.off"))
            Try
              Calc(w)
@@ -234,11 +234,14 @@ Public Class CalculationTests
   Public Sub SketchPaneListsTheDataOfTheChosenBolt()
     OnUi(Sub()
            Dim f As frmMain = AppHost.MainWindow()
-           Calc(Example(f))
+           Dim w As frmInput = Example(f)
+           ' "HAB MH30(36)" is computed as the HAB MH36 the solver writes.
+           w.RadioButton11.Checked = True : w.cb_HCCType.SelectedIndex = 1
+           Calc(w)
            Dim items() As String = Field(Of frmSkizze)(f, "wSkizze").ListBox1.Items.Cast(Of String).ToArray
-           Assert.Equal(" HAB H16", items(1))
-           Assert.Contains(" hn = 310.0 mm", items)
-           Assert.Contains(" N Rk,s = 78.5 kN", items)
+           Assert.Equal(" HAB MH36", items(1))
+           Assert.Contains(" hn = 680.0 mm", items)
+           Assert.Contains(" N Rk,s = 522.9 kN", items)
          End Sub)
   End Sub
 
