@@ -14,7 +14,7 @@ Friend Module AppHost
   Public ReadOnly Shown As New List(Of String)
   ''' <summary>The answers the next message boxes get; OK (or the first button) when empty.</summary>
   Public ReadOnly Answers As New Queue(Of DialogResult)
-  ''' <summary>Called with each other modal form once it is shown; closes it when it returns True.</summary>
+  ''' <summary>Called with each other modal form while it is shown; closes it when it returns True.</summary>
   Public OnDialog As Func(Of Form, Boolean)
 
   Private WithEvents _Watch As Timer
@@ -54,7 +54,7 @@ Friend Module AppHost
                 End Try
                 done.Set()
               End Sub)
-    If Not done.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("The UI thread did not finish the test.")
+    If Not done.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("The UI thread did not finish the test. Open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).Select(Function(x) x.GetType.Name & " """ & x.Text & """")))
     If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
   End Sub
 
@@ -118,7 +118,10 @@ Friend Module AppHost
         f.BeginInvoke(New Action(Sub() If f.Visible Then button.PerformClick()))
       ElseIf f.Modal AndAlso OnDialog IsNot Nothing Then
         Dim handler As Func(Of Form, Boolean) = OnDialog
-        f.BeginInvoke(New Action(Sub() If f.Visible AndAlso handler(f) Then f.Close()))
+        f.BeginInvoke(New Action(Sub()
+                                   If Not f.Visible Then Return
+                                   If handler(f) Then f.Close() Else _Answered.Remove(f)
+                                 End Sub))
       Else
         _Answered.Remove(f)
       End If
