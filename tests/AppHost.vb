@@ -103,6 +103,7 @@ Friend Module AppHost
   End Sub
 
   Private Sub _Watch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _Watch.Tick
+    _Answered.RemoveWhere(Function(x) Not x.Visible)
     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
       If Not f.Visible OrElse Not _Answered.Add(f) Then Continue For
       If TypeOf f Is frmSplash Then
