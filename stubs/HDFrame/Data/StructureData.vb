@@ -112,10 +112,10 @@ Namespace HDFrame.Data
     ''' docked beside it, shows Form and calls its DataSelectedElementChanged.
     ''' </summary>
     Public Sub ActivateForm(ByVal Form As Form)
-      If Not _ActiveForm Is Nothing AndAlso Not _ActiveForm Is Form Then Conceal(_ActiveForm)
+      If Not _ActiveForm Is Nothing AndAlso Not _ActiveForm Is Form Then _ActiveForm.Hide()
       If Not Form.Parent Is Nothing Then
         For Each c As Control In Form.Parent.Controls
-          If TypeOf c Is Form AndAlso Not c Is Form Then Conceal(CType(c, Form))
+          If TypeOf c Is Form AndAlso Not c Is Form Then c.Hide()
         Next
       End If
       _ActiveForm = Form
@@ -123,16 +123,6 @@ Namespace HDFrame.Data
       If TypeOf Form Is IDataSelectedElementHandling Then
         CType(Form, IDataSelectedElementHandling).DataSelectedElementChanged(Me, EventArgs.Empty)
       End If
-    End Sub
-
-    ''' <summary>
-    ''' Hides a form. Mono waits for the X server's unmap notice when it hides a form in the Normal
-    ''' state, and may wait for ever for a form docked in a panel; a docked form fills its panel
-    ''' anyway, so it is hidden in the Maximized state, for which Mono does not wait.
-    ''' </summary>
-    Private Shared Sub Conceal(ByVal f As Form)
-      If Not f.TopLevel Then f.WindowState = FormWindowState.Maximized
-      f.Hide()
     End Sub
 #End Region
 
