@@ -194,6 +194,9 @@ Namespace ViewGraphic
     End Sub
 
     Private Sub Cover_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
+      ' An empty picture leaves the box as its owner painted it (the sketch pane shows the input
+      ' sketches until frmResult draws a result there).
+      If Picture Is Nothing OrElse Picture.Count = 0 Then Exit Sub
       Dim Box As Control = CType(sender, Control)
       Dim bmp As Bitmap = _Cover.Bitmap
       If bmp IsNot Nothing AndAlso bmp.Width >= Box.ClientSize.Width AndAlso bmp.Height >= Box.ClientSize.Height Then
