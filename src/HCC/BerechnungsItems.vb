@@ -827,7 +827,8 @@ Public Class ClipboardTable
             Line = ""
 
             ' Only visible columns are copied. Cells are separated by tabs, and each row ends with
-            ' a carriage return and no line feed.
+            ' a line break (a carriage return alone is no line of TextBox.Lines under Mono, so the
+            ' program's own paste read it as one row).
             For col As Integer = 0 To _DataGrid.VisibleColumnCount - 1
 
                 Line &= _DataGrid.Item(row, col).ToString
@@ -838,7 +839,7 @@ Public Class ClipboardTable
 
                 Else
 
-                    Line &= Convert.ToChar(13)
+                    Line &= vbCrLf
 
                 End If
 

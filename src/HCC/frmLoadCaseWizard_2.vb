@@ -263,6 +263,9 @@ Public Class frmLoadCaseWizard_2
 
         DataGrid_LoadTable.TableStyles.Clear()
         DataGrid_LoadTable.TableStyles.Add(ts)
+        ' The list does not report added or removed rows; a grid on the screen reads it again here
+        ' (under Mono it would keep showing the rows it had).
+        If DataGrid_LoadTable.IsHandleCreated Then CType(BindingContext(DataGrid_LoadTable.DataSource, DataGrid_LoadTable.DataMember), CurrencyManager).Refresh()
 
     End Sub
 
@@ -313,6 +316,8 @@ Public Class frmLoadCaseWizard_2
     Private Function CreateLoads() As Boolean
 
         Try
+            ' Rows of an earlier OK that failed are dropped, so each formula gets its own row.
+            _Loads.Clear()
             'Definitions-Variablen herstellen
             For i As Integer = 0 To _Wizard.TSF.Count - 1
                 Dim Load As New LoadCase

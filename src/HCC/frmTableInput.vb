@@ -225,6 +225,9 @@ Public Class frmTableInput
 
         DataGrid_LoadTable.TableStyles.Clear()
         DataGrid_LoadTable.TableStyles.Add(TableStyle_1)
+        ' The list does not report added or removed rows; a grid on the screen reads it again here
+        ' (under Mono it would keep showing the rows it had).
+        If DataGrid_LoadTable.IsHandleCreated Then CType(BindingContext(DataGrid_LoadTable.DataSource, DataGrid_LoadTable.DataMember), CurrencyManager).Refresh()
     End Sub
 
     Private Sub ColumnTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
