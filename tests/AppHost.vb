@@ -22,6 +22,7 @@ Friend Module AppHost
   Private ReadOnly _Answered As New HashSet(Of Form)
   Private _Main As frmMain
   Private ReadOnly _Work As New Concurrent.BlockingCollection(Of Action)
+  Private _Stuck As Boolean
 
   Sub New()
     Dim home As String = IO.Path.Combine(IO.Path.GetTempPath, "hcc-tests-" & Process.GetCurrentProcess.Id)
@@ -44,6 +45,7 @@ Friend Module AppHost
 
   ''' <summary>Runs a test's body on the UI thread and hands its failure back.</summary>
   Public Sub OnUi(ByVal body As Action)
+    If _Stuck Then Throw New TimeoutException("The UI thread is still stuck in an earlier test.")
     Dim failure As Exception = Nothing
     Dim done As New Threading.ManualResetEventSlim
     _Work.Add(Sub()
@@ -54,7 +56,8 @@ Friend Module AppHost
                 End Try
                 done.Set()
               End Sub)
-    If Not done.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("The UI thread did not finish the test. Open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).Select(Function(x) x.GetType.Name & " """ & x.Text & """")))
+    _Stuck = Not done.Wait(TimeSpan.FromMinutes(3))
+    If _Stuck Then Throw New TimeoutException("The UI thread did not finish the test. Open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).Select(Function(x) x.GetType.Name & " """ & x.Text & """")))
     If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
   End Sub
 
