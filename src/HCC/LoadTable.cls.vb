@@ -210,7 +210,7 @@ Namespace HCC
 			' Attributes are written with single quotes, and the final Replace turns them into
 			' double quotes.
 			Dim Result As String = "<Load>"
-			Result &= String.Format("<Commend value='{0}'/>", _Commend)
+			Result &= String.Format("<Commend value='{0}'/>", HDFrame.Data.StructurePosition.RemoveNotAllowXMLChars(_Commend))
 			Result &= String.Format("<N value='{0}'/>", _N)
 			Result &= String.Format("<Vx value='{0}'/>", _Vx)
 			Result &= String.Format("<Vy value='{0}'/>", _Vy)

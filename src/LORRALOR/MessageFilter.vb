@@ -10,7 +10,8 @@ Namespace LORRALOR
         Public Event KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 
         ''' <summary>
-        ''' Returns False by default, so every message, F5 included, still reaches its window.
+        ''' F5 is consumed here, so the menu shortcut and the form's KeyDown do not step the explorer
+        ''' a second time; every other message still reaches its window.
         ''' </summary>
         Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements System.Windows.Forms.IMessageFilter.PreFilterMessage
             Dim nn As Integer
@@ -19,6 +20,7 @@ Namespace LORRALOR
                 ' Modifier keys aren't checked, so Shift+F5 or Ctrl+F5 also raises KeyDown.
                 If nn = Keys.F5 Then
                     RaiseEvent KeyDown(Me, New KeyEventArgs(Keys.F5))
+                    Return True
                 End If
 
             End If

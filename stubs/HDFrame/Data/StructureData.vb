@@ -17,6 +17,8 @@ Namespace HDFrame.Data
     Private _RootComponent As New StructureComponent
     Private _SelectedElement As StructureElement
     Private _ActiveForm As Form
+    ''' <summary>The component last selected itself or through one of its positions.</summary>
+    Private _LastComponent As StructureComponent
     Private _FileName As String = ""
     Private _Changed As Boolean
 
@@ -97,6 +99,8 @@ Namespace HDFrame.Data
         Dim TypeChanged As Boolean = _SelectedElement Is Nothing OrElse Value Is Nothing OrElse _
           Not _SelectedElement.GetType Is Value.GetType
         _SelectedElement = Value
+        If TypeOf Value Is StructureComponent Then _LastComponent = CType(Value, StructureComponent)
+        If TypeOf Value Is StructurePosition Then _LastComponent = ParentOf(Value)
         If TypeChanged Then
           RaiseEvent SelectedElementTypeChanged(Me, EventArgs.Empty)
         ElseIf TypeOf _ActiveForm Is IDataSelectedElementHandling Then
@@ -127,13 +131,12 @@ Namespace HDFrame.Data
 #End Region
 
 #Region "Elements"
-    ''' <summary>The selected component, the component of the selected position, else the first one (made if none).</summary>
+    ''' <summary>
+    ''' The component last selected (itself or through one of its positions) while it is still in the
+    ''' tree, else the first one (made if none). Selecting the project keeps it.
+    ''' </summary>
     Friend Function CurrentComponent() As StructureComponent
-      If TypeOf _SelectedElement Is StructureComponent Then Return CType(_SelectedElement, StructureComponent)
-      If TypeOf _SelectedElement Is StructurePosition Then
-        Dim p As StructureComponent = ParentOf(_SelectedElement)
-        If Not p Is Nothing Then Return p
-      End If
+      If Not _LastComponent Is Nothing AndAlso Not ParentOf(_LastComponent) Is Nothing Then Return _LastComponent
       For Each e As StructureElement In _RootComponent.List
         If TypeOf e Is StructureComponent Then Return CType(e, StructureComponent)
       Next

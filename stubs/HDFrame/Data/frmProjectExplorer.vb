@@ -101,6 +101,9 @@ Namespace HDFrame.Data
         AddHandler _Data.ElementTextChanged, AddressOf Data_ElementTextChanged
       End If
       FillTree()
+      ' Made top-level again after it was docked, the window still sits in the old parent under
+      ' Mono; a new handle makes it a window of its own.
+      If Me.TopLevel AndAlso Me.IsHandleCreated Then Me.RecreateHandle()
       Me.Show()
     End Sub
 
@@ -162,9 +165,12 @@ Namespace HDFrame.Data
       If Not n Is Nothing Then n.Text = NodeText(Element)
     End Sub
 
-    ''' <summary>A node chosen by the user becomes the data's selected element.</summary>
+    ''' <summary>
+    ''' A node chosen by the user (mouse or keyboard) becomes the data's selected element; the tree's
+    ''' own choice of a first node when it gets the focus does not.
+    ''' </summary>
     Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles TreeView1.AfterSelect
-      If _Filling OrElse _Data Is Nothing Then Return
+      If _Filling OrElse _Data Is Nothing OrElse e.Action = TreeViewAction.Unknown Then Return
       _Data.SelectedElement = CType(e.Node.Tag, StructureElement)
     End Sub
 
@@ -173,6 +179,7 @@ Namespace HDFrame.Data
       If e.Button Is TBB_Add Then
         Dim c As StructureComponent = _Data.AddComponent(_Data.RootComponent)
         TreeView1.SelectedNode = FindNode(TreeView1.Nodes, c)
+        _Data.SelectedElement = c
       ElseIf e.Button Is TBB_Delete Then
         If TreeView1.SelectedNode Is Nothing Then Return
         Dim el As StructureElement = CType(TreeView1.SelectedNode.Tag, StructureElement)
