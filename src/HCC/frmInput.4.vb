@@ -199,7 +199,7 @@ Partial Public Class frmInput
         Anz_NumEdit.Value = "1"
         ' CStr and ToString use the current culture. A value like 0.3 appears with that culture's
         ' decimal separator, for example "0,3".
-        b_NumEdit.Value = CStr(0.3)
+        a_NumEdit.Value = CStr(0.3)
         b_NumEdit.Value = CStr(0.3)
         k_NumEdit.Value = "15"
         h_NumEdit.Value = "3"
