@@ -14,18 +14,21 @@ Friend Module AppHost
   Public ReadOnly Shown As New List(Of String)
   ''' <summary>The answers the next message boxes get; OK (or the first button) when empty.</summary>
   Public ReadOnly Answers As New Queue(Of DialogResult)
-  ''' <summary>Called with each other modal form once it is shown; closes it when it returns True.</summary>
+  ''' <summary>Called with each other modal form while it is shown; closes it when it returns True.</summary>
   Public OnDialog As Func(Of Form, Boolean)
 
   Private WithEvents _Watch As Timer
+  ''' <summary>The dialogs answered already: each gets one answer, even before its answer has run.</summary>
+  Private ReadOnly _Answered As New HashSet(Of Form)
   Private _Main As frmMain
   Private ReadOnly _Work As New Concurrent.BlockingCollection(Of Action)
+  Private _Stuck As Boolean
 
   Sub New()
     Dim home As String = IO.Path.Combine(IO.Path.GetTempPath, "hcc-tests-" & Process.GetCurrentProcess.Id)
     Environment.SetEnvironmentVariable("HOME", home)
     Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", IO.Path.Combine(home, ".config"))
-    [Global].StartupPath = Folder
+    [Global].StartupPath = Folder.TrimEnd("/"c, "\"c) & IO.Path.DirectorySeparatorChar
     Dim ui As New Threading.Thread(AddressOf UiLoop) With {.IsBackground = True}
     ui.SetApartmentState(Threading.ApartmentState.STA)
     ui.Start()
@@ -42,6 +45,7 @@ Friend Module AppHost
 
   ''' <summary>Runs a test's body on the UI thread and hands its failure back.</summary>
   Public Sub OnUi(ByVal body As Action)
+    If _Stuck Then Throw New TimeoutException("The UI thread is still stuck in an earlier test.")
     Dim failure As Exception = Nothing
     Dim done As New Threading.ManualResetEventSlim
     _Work.Add(Sub()
@@ -52,7 +56,8 @@ Friend Module AppHost
                 End Try
                 done.Set()
               End Sub)
-    If Not done.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("The UI thread did not finish the test.")
+    _Stuck = Not done.Wait(TimeSpan.FromMinutes(3))
+    If _Stuck Then Throw New TimeoutException("The UI thread did not finish the test. Open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).Select(Function(x) x.GetType.Name & " """ & x.Text & """")))
     If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
   End Sub
 
@@ -101,20 +106,28 @@ Friend Module AppHost
   End Sub
 
   Private Sub _Watch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _Watch.Tick
+    _Answered.RemoveWhere(Function(x) Not x.Visible)
     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-      If TypeOf f Is frmSplash AndAlso f.Visible Then
+      If Not f.Visible OrElse Not _Answered.Add(f) Then Continue For
+      If TypeOf f Is frmSplash Then
         ' The licence stand-in refuses, so Start is hidden: the test presses it itself. Each answer
         ' is posted, so that a dialog it opens does not stop this timer.
         f.BeginInvoke(New Action(Sub() Invoke(f, "Button1_Click", f, EventArgs.Empty)))
-      ElseIf f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
+      ElseIf f.GetType.Name = "MessageBoxForm" Then
         Shown.Add(MessageText(f))
         Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK)
-        Dim button As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer)
+        ' Mono's buttons are known by their text ("No" there carries DialogResult Cancel)
+        Dim button As Button = If(f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = answer.ToString), f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = answer))
         If button Is Nothing Then button = f.Controls.OfType(Of Button).First
-        f.BeginInvoke(New Action(AddressOf button.PerformClick))
-      ElseIf f.Modal AndAlso OnDialog IsNot Nothing AndAlso f.Visible Then
+        f.BeginInvoke(New Action(Sub() If f.Visible Then button.PerformClick()))
+      ElseIf f.Modal AndAlso OnDialog IsNot Nothing Then
         Dim handler As Func(Of Form, Boolean) = OnDialog
-        f.BeginInvoke(New Action(Sub() If handler(f) Then f.Close()))
+        f.BeginInvoke(New Action(Sub()
+                                   If Not f.Visible Then Return
+                                   If handler(f) Then f.Close() Else _Answered.Remove(f)
+                                 End Sub))
+      Else
+        _Answered.Remove(f)
       End If
     Next
   End Sub
