@@ -5,7 +5,6 @@ Public Class InputTests
   ''' <summary>File > New; the input form with one zeroed load row and no wizard (New keeps the old table).</summary>
   Private Shared Function NewInput(ByVal f As frmMain) As frmInput
     Field(Of SolutionData)(f, "_Data").Changed = False
-    Pump(1000)
     Click(f.mnuNew)
     Dim inp As frmInput = Field(Of frmInput)(f, "wInput")
     Field(Of frmTableInput)(inp, "wTableInput").ClearLoadTableXXX()
