@@ -23,6 +23,7 @@ Friend Module AppHost
   Private _Main As frmMain
   Private ReadOnly _Work As New Concurrent.BlockingCollection(Of Action)
   Private _Stuck As Boolean
+  Private _Stop As Boolean
 
   Sub New()
     Dim home As String = IO.Path.Combine(IO.Path.GetTempPath, "hcc-tests-" & Process.GetCurrentProcess.Id)
@@ -32,6 +33,11 @@ Friend Module AppHost
     Dim ui As New Threading.Thread(AddressOf UiLoop) With {.IsBackground = True}
     ui.SetApartmentState(Threading.ApartmentState.STA)
     ui.Start()
+    ' The loop stops before the runtime goes down, so no paint is cut off inside the graphics library.
+    AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                     _Stop = True
+                                                     ui.Join(5000)
+                                                   End Sub
   End Sub
 
   Private Sub UiLoop()
@@ -40,7 +46,7 @@ Friend Module AppHost
     Do
       Dim work As Action = Nothing
       If _Work.TryTake(work, 10) Then work() Else Application.DoEvents()
-    Loop
+    Loop Until _Stop
   End Sub
 
   ''' <summary>Runs a test's body on the UI thread and hands its failure back.</summary>

@@ -178,6 +178,10 @@ Public Class ProjectTests
            Assert.Equal("Hide", state())
            Click(f.mnuProject_Explorer) : Click(f.mnuProject_Explorer)
            Assert.Equal("Dock", state())
+           ' the panes beside the input hide and show again after floating left no room for messages
+           wi.TabControl1.SelectedIndex = 2 : Pump()
+           wi.TabControl1.SelectedIndex = 0 : Pump()
+           Assert.True(f.PanelMessage.Visible AndAlso f.PanelMessage.Height > 0)
          End Sub)
   End Sub
 

@@ -387,6 +387,9 @@ Partial Class frmMain
     ' control.
     wForm.TopLevel = False
     wForm.Dock = DockStyle.Fill
+    ' The panel keeps one pixel inside its border: Mono loops when a docked form grows again
+    ' from zero size (the message pane has none after the explorer floats and docks again).
+    Cont.MinimumSize = Cont.Size - Cont.ClientSize + New Size(1, 1)
     Cont.Controls.Add(wForm)
   End Sub
 

@@ -226,8 +226,14 @@ Public Class frmTableInput
         DataGrid_LoadTable.TableStyles.Clear()
         DataGrid_LoadTable.TableStyles.Add(TableStyle_1)
         ' The list does not report added or removed rows; a grid on the screen reads it again here
-        ' (under Mono it would keep showing the rows it had).
-        If DataGrid_LoadTable.IsHandleCreated Then CType(BindingContext(DataGrid_LoadTable.DataSource, DataGrid_LoadTable.DataMember), CurrencyManager).Refresh()
+        ' (under Mono it would keep showing the rows it had). Mono's grid then writes the current
+        ' cell's own text back into its edit box, which is no edit: the result is kept meanwhile.
+        If DataGrid_LoadTable.IsHandleCreated Then
+            Dim Calculation As CalHCC = _Calculation
+            _Calculation = Nothing
+            CType(BindingContext(DataGrid_LoadTable.DataSource, DataGrid_LoadTable.DataMember), CurrencyManager).Refresh()
+            _Calculation = Calculation
+        End If
     End Sub
 
     Private Sub ColumnTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
