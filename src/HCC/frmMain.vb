@@ -1201,19 +1201,14 @@ Partial Class frmMain
   ''' </summary>
   Private Sub wInput_ChangedVisible(ByVal sender As Object, ByVal Visible As Boolean) Handles wInput.ChangedVisible, wProject.ChangedVisible
     If Not Me.PanelSkizze.Visible = Visible Then
-      ' The panes beside the input are hidden while it takes the full width and shown again only
-      ' after it has its width back, so no docked form there is ever sized to zero width (Mono
-      ' overflows its stack when such a form grows again).
       If Visible Then
-        ' Restores the width captured when the input form was first docked.
-        Me.PanelInput.Width = PanelInputDefaultWidth
         Me.PanelSkizze.Visible = True
         Me.PanelOutput.Visible = True
-        Me.PanelMessage.Visible = True
+        ' Restores the width captured when the input form was first docked.
+        Me.PanelInput.Width = PanelInputDefaultWidth
       Else
         Me.PanelSkizze.Visible = False
         Me.PanelOutput.Visible = False
-        Me.PanelMessage.Visible = False
         Me.PanelInput.Width = Me.ClientSize.Width - Me.PanelInput.Left
       End If
     End If
