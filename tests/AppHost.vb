@@ -17,6 +17,9 @@ Friend Module AppHost
   ''' <summary>Called with each other modal form while it is shown; closes it when it returns True.</summary>
   Public OnDialog As Func(Of Form, Boolean)
 
+  ''' <summary>Where the printer's stand-in (README) writes each job as a PDF: ~/PDF, read before HOME is changed.</summary>
+  Public ReadOnly PdfFolder As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+
   Private WithEvents _Watch As Timer
   ''' <summary>The dialogs answered already: each gets one answer, even before its answer has run.</summary>
   Private ReadOnly _Answered As New HashSet(Of Form)
@@ -33,11 +36,14 @@ Friend Module AppHost
     Dim ui As New Threading.Thread(AddressOf UiLoop) With {.IsBackground = True}
     ui.SetApartmentState(Threading.ApartmentState.STA)
     ui.Start()
-    ' The loop stops before the runtime goes down, so no paint is cut off inside the graphics library.
-    AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
-                                                     _Stop = True
-                                                     ui.Join(5000)
-                                                   End Sub
+    ' The loop stops before the runtime or the runner's test domain goes down, so no paint is cut
+    ' off inside the graphics library and the domain can unload.
+    Dim halt As EventHandler = Sub()
+                                 _Stop = True
+                                 ui.Join(5000)
+                               End Sub
+    AddHandler AppDomain.CurrentDomain.ProcessExit, halt
+    AddHandler AppDomain.CurrentDomain.DomainUnload, halt
   End Sub
 
   Private Sub UiLoop()
@@ -110,6 +116,33 @@ Friend Module AppHost
     item.PerformClick()
     Pump()
   End Sub
+
+  ''' <summary>Presses a toolbar button, as the user does.</summary>
+  Public Sub Press(ByVal bar As ToolBar, ByVal button As ToolBarButton)
+    Invoke(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(button))
+  End Sub
+
+  ''' <summary>Presses the print button (tagged 0) of a print preview dialog.</summary>
+  Public Sub PressPrint(ByVal preview As Form)
+    Dim bar As ToolBar = preview.Controls.OfType(Of ToolBar).Single
+    Press(bar, bar.Buttons.Cast(Of ToolBarButton).First(Function(b) Equals(b.Tag, 0)))
+  End Sub
+
+  ''' <summary>Waits for the first PDF the printer writes after the given time and gives its text.</summary>
+  Public Function PrintedText(ByVal since As DateTime) As String
+    Dim pdf As IO.FileInfo = Nothing, size As Long = -1
+    For i As Integer = 1 To 120
+      Pump(500)
+      If Not IO.Directory.Exists(PdfFolder) Then Continue For
+      pdf = New IO.DirectoryInfo(PdfFolder).GetFiles("*.pdf").Where(Function(x) x.LastWriteTime >= since).OrderBy(Function(x) x.LastWriteTime).FirstOrDefault
+      If pdf IsNot Nothing AndAlso pdf.Length > 0 AndAlso pdf.Length = size Then Exit For
+      If pdf IsNot Nothing Then size = pdf.Length
+    Next
+    Assert.NotNull(pdf)
+    Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+      Return p.StandardOutput.ReadToEnd
+    End Using
+  End Function
 
   Private Sub _Watch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _Watch.Tick
     _Answered.RemoveWhere(Function(x) Not x.Visible)

@@ -53,9 +53,9 @@ Public Class GraphicTests
     End Using
   End Function
 
-  ''' <summary>The picture menu of GeoView and the Shoes view: copy, DXF, GIF, print after the scale dialog, zoom +.</summary>
+  ''' <summary>The picture menu of GeoView and the Shoes view: copy, DXF, GIF, print after the scale dialog from the preview (a PDF holding the given text), zoom +.</summary>
   Private Shared Sub UsePictureMenu(ByVal copy As MenuItem, ByVal dxf As MenuItem, ByVal gif As MenuItem, ByVal print As MenuItem, _
-                                    ByVal zoomPlus As MenuItem, ByVal box As Control, ByVal doc As PrintDocument)
+                                    ByVal zoomPlus As MenuItem, ByVal box As Control, ByVal doc As PrintDocument, ByVal printed As String)
     Clipboard.Clear()
     Click(copy)
     Assert.True(Clipboard.ContainsImage())
@@ -78,17 +78,17 @@ Public Class GraphicTests
                    d.DialogResult = DialogResult.OK
                    Return False
                  End If
-                 ' What the preview's Print button should do; Mono's does nothing and leaves its preview controller.
-                 doc.PrintController = New StandardPrintController
-                 doc.Print()
+                 PressPrint(d)
                  Return True
                End Function
+    Dim since As DateTime = DateTime.Now
     Click(print)
     Pump()
     RemoveHandler doc.PrintPage, page
     OnDialog = Nothing
     Assert.Equal({"frmPrintScale", "PrintPreviewDialog"}, dialogs)
     Assert.True(pages > 0)
+    Assert.Contains(printed, PrintedText(since))
 
     Dim before As Integer = Ink(box)
     Click(zoomPlus)
@@ -125,7 +125,7 @@ Public Class GraphicTests
            Pump()
            Assert.Single(Parts(Field(Of Graphic_Geom)(g, "_Graphic").Graphic).OfType(Of RGraphicPLAN_ABCD))
            Assert.Contains(" kN", g.RichTextBox1.Text)
-           UsePictureMenu(g.mnuCopy, g.mnuDXF, g.mnuPicSave, g.mnuPicPrint, g.mnuZoomPLUS, g.PictureBox1, g.PrintDocument1)
+           UsePictureMenu(g.mnuCopy, g.mnuDXF, g.mnuPicSave, g.mnuPicPrint, g.mnuZoomPLUS, g.PictureBox1, g.PrintDocument1, "(-)")
            g.Hide()
          End Sub)
   End Sub
@@ -151,6 +151,17 @@ Public Class GraphicTests
            Assert.Equal(4, rg.RGraphicPLAN_Shoes.Collection.OfType(Of RGraphicPLAN_OneShoe).Count)
            Assert.Equal(2, rg.RGraphicPLAN_Shoes.CountPos)
            Assert.Contains(rg.RGraphicPLAN_Shoes.Collection, Function(p) TypeOf p Is vp_Dimensional_Line)
+           ' each zoom button does what its tooltip names
+           Dim vp As vp_Viewport = v.Picture.Viewport
+           Dim width As Func(Of Single) = Function() CType(Invoke(vp, "VisibleWindow"), RectangleF).Width
+           Dim bar As ToolBar = CType(Invoke(v, "get_ToolBar1"), ToolBar)
+           vp.ZoomPlus()
+           For Each b As ToolBarButton In bar.Buttons.Cast(Of ToolBarButton).Take(4)
+             Dim before As Single = width()
+             Press(bar, b)
+             Assert.True(If(b.ToolTipText = "Zoom Fenster", vp.ZoomWindow, If(b.ToolTipText = "Zoom +", width() < before, width() > before)), b.ToolTipText)
+           Next
+           vp.ZoomWindow = False
            v.Hide()
          End Sub)
   End Sub
@@ -196,7 +207,7 @@ Public Class GraphicTests
              Dim shoe As RGraphicPLAN_OneShoe = Parts(Field(Of Graphic_Shoes)(sv, "_Graphic").Graphic).OfType(Of RGraphicPLAN_OneShoe).Single
              Assert.Equal({"HAB H24"}, ShoesGeoData.Obj.Dv.Cast(Of DataRowView).Select(Function(r) r("Name").ToString))
              Assert.Equal(44, shoe.Collection.OfType(Of vp_Polygon).First.Point(0).X)
-             UsePictureMenu(sv.mnuCopy, sv.mnuDXF, sv.mnuPicSave, sv.mnuPicPrint, sv.mnuZoomPLUS, sv.PictureBox1, sv.PrintDocument1)
+             UsePictureMenu(sv.mnuCopy, sv.mnuDXF, sv.mnuPicSave, sv.mnuPicPrint, sv.mnuZoomPLUS, sv.PictureBox1, sv.PrintDocument1, "")
 
              Click(sv.mnuDataEdit)
              sv.DataGrid1(0, 1) = 80

@@ -126,6 +126,29 @@ Public Class PrintTests
   End Sub
 
   <Fact>
+  Public Sub PreviewPrintsTheReportWhosePlansLabelTheirOwnSides()
+    OnUi(Sub()
+           Dim f As frmMain = Calculated()
+           Dim inp As frmInput = Field(Of frmInput)(f, "wInput")
+           inp.a_NumEdit.Value = "0.5" : inp.b_NumEdit.Value = "0.4"
+           AddPosition(inp, "1", 1, inp.RadioButton1, 0, False)
+           Dim preview As Func(Of Form, Boolean) = PreviewAnswer()
+           AppHost.OnDialog = Function(d As Form)
+                                If Not preview(d) Then Return False
+                                PressPrint(d)
+                                Return True
+                              End Function
+           Dim since As DateTime = DateTime.Now
+           Click(f.mnuPageView)
+           Dim text As String = PrintedText(since)
+           ' the shoe plan and the anchor plan
+           Assert.Contains("a = 500", text)
+           Assert.DoesNotContain("a = 400", text)
+           Assert.DoesNotContain("b = 500", text)
+         End Sub)
+  End Sub
+
+  <Fact>
   Public Sub PrintSendsTheChosenPagesToThePrinter()
     OnUi(Sub()
            Dim f As frmMain = Calculated()

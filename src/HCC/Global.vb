@@ -42,6 +42,21 @@ Public Class [Global]
   End Sub
 
   ''' <summary>
+  ''' Mono's print preview only writes a line to the console when its print button (the toolbar
+  ''' button tagged 0) is pressed: this prints the previewed document there. The preview leaves its
+  ''' own controller on the document, so the printer's is set first. .NET's preview has no ToolBar.
+  ''' </summary>
+  Public Shared Sub ConnectPrintButton(ByVal preview As PrintPreviewDialog)
+    For Each bar As ToolBar In preview.Controls.OfType(Of ToolBar)()
+      AddHandler bar.ButtonClick, Sub(sender As Object, e As ToolBarButtonClickEventArgs)
+                                    If Not Equals(e.Button.Tag, 0) Then Return
+                                    preview.Document.PrintController = New Printing.StandardPrintController
+                                    preview.Document.Print()
+                                  End Sub
+    Next
+  End Sub
+
+  ''' <summary>
   ''' Calls to this method are dropped from builds without DEBUG, so the debug button appears only
   ''' in debug builds.
   ''' </summary>

@@ -187,7 +187,7 @@ Public Class RGraphicPLAN_DL
 
                 _DimensionalLine = New vp_Dimensional_Line(Me.Viewport)
                 Add(_DimensionalLine)
-                _DimensionalLine.SetValue(Right, _ColumMin.Y, Right, _ColumMax.Y, "a")
+                _DimensionalLine.SetValue(Right, _ColumMin.Y, Right, _ColumMax.Y, "b")
 
             ' Centre lines cross at the origin and extend 50 past the column on each side.
             Case Else 'Trường hợp là nút khớp, ta vẽ thêm đường gióng tâm cột
@@ -238,13 +238,13 @@ Public Class RGraphicPLAN_DL
 
         'Đặt kích thước tiết diện hình chữ nhật (tạm thời cll)
         If b < 9 Then
-            ' Below 9, the overall "b" line is offset by one line height from the chain. For
+            ' Below 9, the overall "a" line is offset by one line height from the chain. For
             ' layouts 9 and above it sits at _ColumMin.Y.
             TopHorisLine -= _DimensionalLine.Height
         End If
         _DimensionalLine = New vp_Dimensional_Line(Me.Viewport)
         Add(_DimensionalLine)
-        _DimensionalLine.SetValue(_ColumMin.X, TopHorisLine, _ColumMax.X, TopHorisLine, "b") 'Chiều dài tôn dọc cột
+        _DimensionalLine.SetValue(_ColumMin.X, TopHorisLine, _ColumMax.X, TopHorisLine, "a") 'Chiều dài tôn dọc cột
 
     End Sub
 

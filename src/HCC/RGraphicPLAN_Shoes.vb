@@ -847,7 +847,7 @@ Public Class RGraphicPLAN_Shoes
 
     ''' <summary>
     ''' Dimension chains for rectangular types, or axis lines, edge distance and angles for round
-    ''' columns, followed by the overall width "b".
+    ''' columns, followed by the overall width "a".
     ''' </summary>
     Private Sub SetDimensional_Line(ByVal Cal As CalHCC)
         Dim Art_Bef As Int32
@@ -989,14 +989,14 @@ Public Class RGraphicPLAN_Shoes
                     Bemassung_Line.SetValue(D1, _ColumMax.Y - ModH, D1, _ColumMax.Y, "vT", vp_DimensionalObject.DL_TextAlign.Right)
                 End If
 
-                ' The overall "a" dimension is pushed out by the height of the last chain line
+                ' The overall "b" dimension is pushed out by the height of the last chain line
                 ' drawn: "vT", or the last line from the type switch for types 5 and 6.
                 D1 += Bemassung_Line.Height
 
 
                 Bemassung_Line = New vp_Dimensional_Line(Viewport)
                 Add(Bemassung_Line)
-                Bemassung_Line.SetValue(D1, _ColumMin.Y, D1, _ColumMax.Y, "a")
+                Bemassung_Line.SetValue(D1, _ColumMin.Y, D1, _ColumMax.Y, "b")
 
             Case Else
                 VP_Line1 = New vp_Line()
@@ -1040,14 +1040,14 @@ Public Class RGraphicPLAN_Shoes
 
 
         If Art_Bef < 9 Then
-            ' For rectangular columns "b" is pushed below the chain by the height of the "a" line.
-            ' Round columns draw "b" directly on ColumMin.Y.
+            ' For rectangular columns "a" is pushed below the chain by the height of the "b" line.
+            ' Round columns draw "a" directly on ColumMin.Y.
             PosFaktor -= Bemassung_Line.Height
         End If
 
         Bemassung_Line = New vp_Dimensional_Line(Viewport)
         Add(Bemassung_Line)
-        Bemassung_Line.SetValue(_ColumMin.X, PosFaktor, _ColumMax.X, PosFaktor, "b")
+        Bemassung_Line.SetValue(_ColumMin.X, PosFaktor, _ColumMax.X, PosFaktor, "a")
     End Sub
 End Class
 End Namespace

@@ -378,6 +378,7 @@ Public Class frmGeometry
 
         Dim prev As New PrintPreviewDialog
         prev.Document = PrintDocument1
+        [Global].ConnectPrintButton(prev)
         prev.ShowDialog()
 
     End Sub

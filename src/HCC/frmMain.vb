@@ -523,6 +523,7 @@ Partial Class frmMain
     _PageResult.Init(_Printer, _PageFrame)
 
     _PageResult.Calculation = _Calculation
+    [Global].ConnectPrintButton(PrintPreviewDialog1)
 
     'call menu drawing procedure
     Call Menu_OwnerDraw()

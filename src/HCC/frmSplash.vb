@@ -17,6 +17,10 @@ Public Class frmSplash
     ''' Starts True so that any close other than Start counts as a cancel.
     ''' </summary>
     Private _IsCanceled As Boolean = True
+    ''' <summary>
+    ''' Set when an exit is under way: by the registration's Abbrechen, or by the Closing below.
+    ''' </summary>
+    Friend Shared Exiting As Boolean
 
     Public Sub New()
         MyBase.New()
@@ -239,7 +243,10 @@ Public Class frmSplash
             Language.Obj.SetLanguage(CType(CType(Me.ImageCombo1.SelectedItem, ImageComboItem).Tag, Language.eLanguage), True)
         End If
 
-        If Me._IsCanceled Then
+        ' Application.Exit raises Closing (Mono: again, inside its own loop over the open forms),
+        ' so a Closing during an exit starts no second one; the exit's starter ends the process.
+        If Me._IsCanceled And Not Exiting Then
+            Exiting = True
             Application.Exit()
             System.Environment.Exit(0)
         End If

@@ -113,6 +113,7 @@ Public Class frmSplashRegistration
      Handles CancelBtn.Click
         ' Opened as a dialog from Extras > Registrierung, Cancel only closes it.
         If Me.Modal Then Me.Close() : Return
+        frmSplash.Exiting = True
         Application.Exit()
         ' Application.Exit only asks open forms to close and returns, so Environment.Exit(0) ends
         ' the process at once and no startup code after this dialog runs.

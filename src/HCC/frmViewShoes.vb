@@ -435,6 +435,7 @@ Partial Public Class frmViewShoes
     If Me.Show_ScaleWindow Then
       Dim printPreviewDlg As New PrintPreviewDialog
       printPreviewDlg.Document = PrintDocument1
+      [Global].ConnectPrintButton(printPreviewDlg)
       printPreviewDlg.ShowDialog()
     End If
   End Sub

@@ -1,5 +1,5 @@
 ' Stand-in for the maker's ViewGraphic library (not available): frmViewEdit, the viewer window of a
-' vp_Picture. ViewBox shows Picture; ToolBar1 buttons: 0 zoom window, 1 zoom all, 2 zoom +, 3 zoom -,
+' vp_Picture. ViewBox shows Picture; ToolBar1 buttons: 0 zoom all, 1 zoom +, 2 zoom -, 3 zoom window,
 ' 4 separator, 5 print (scale dialog, then to the printer of Printer), 6 copy, 7 save as GIF, 8 save as DXF.
 ' Closing only hides the window unless DoClose is set.
 Imports System.Drawing.Printing
@@ -24,7 +24,7 @@ Namespace ViewGraphic
       ToolBar1.Dock = DockStyle.Top
       ToolBar1.ShowToolTips = True
       ToolBar1.Appearance = ToolBarAppearance.Flat
-      For Each t As String In {"Zoom", "All", "+", "-", "", "Print", "Copy", "GIF", "DXF"}
+      For Each t As String In {"All", "+", "-", "Zoom", "", "Print", "Copy", "GIF", "DXF"}
         Dim b As New ToolBarButton(t)
         If t = "" Then b.Style = ToolBarButtonStyle.Separator
         ToolBar1.Buttons.Add(b)
@@ -61,10 +61,10 @@ Namespace ViewGraphic
     Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
       If _Picture Is Nothing Then Exit Sub
       Select Case ToolBar1.Buttons.IndexOf(e.Button)
-        Case 0 : _Picture.Viewport.ZoomWindow = True
-        Case 1 : _Picture.Viewport.ZoomAll()
-        Case 2 : _Picture.Viewport.ZoomPlus()
-        Case 3 : _Picture.Viewport.ZoomMinus()
+        Case 0 : _Picture.Viewport.ZoomAll()
+        Case 1 : _Picture.Viewport.ZoomPlus()
+        Case 2 : _Picture.Viewport.ZoomMinus()
+        Case 3 : _Picture.Viewport.ZoomWindow = True
         Case 5 : PrintPicture()
         Case 6 : _Picture.CopyToClipboard()
         Case 7 : SaveAs("GIF-(Graphics Interchange Format) (*.gif)|*.gif", False)
