@@ -91,6 +91,46 @@ Public Class InputTests
   End Sub
 
   <Fact>
+  Public Sub ACellInEditShowsItsRowAfterRowsAreInsertedDeletedAndPastedAndWhatIsTypedThereIsCalculated()
+    OnUi(Sub()
+           Dim f As frmMain = MainWindow()
+           Dim inp As frmInput = NewInput(f)
+           Dim tab As frmTableInput = Field(Of frmTableInput)(inp, "wTableInput")
+           Dim grid As DataGrid = tab.DataGrid_LoadTable
+           Dim loads As DataLoadTable = inp.LocalData.Loads
+           ' the edit box the user sees on a cell, if any
+           Dim box As Func(Of Integer, Integer, Control) = Function(r, c) grid.GetChildAtPoint(grid.GetCellBounds(r, c).Location + New Size(3, 3), GetChildAtPointSkip.Invisible)
+           Dim showsRows As Action = Sub()
+                                       For r As Integer = 0 To loads.Count - 1
+                                         For c As Integer = 0 To 5
+                                           If box(r, c) IsNot Nothing Then Assert.Equal(String.Format("{0:0.00}", grid(r, c)), box(r, c).Text)
+                                         Next
+                                       Next
+                                     End Sub
+           inp.TabControl1.SelectedIndex = 2 : Pump()
+           tab.Btn_AddRow.PerformClick()
+           loads(0).N = 500 : loads(1).N = 300
+           grid.CurrentCell = New DataGridCell(1, 1)
+           tab.Btn_InsertRow.PerformClick()
+           showsRows()
+           Answers.Enqueue(DialogResult.Yes)
+           tab.Btn_DelRow.PerformClick()
+           showsRows()
+           Clipboard.SetDataObject("a" & vbTab & "100" & vbCrLf & "b" & vbTab & "250" & vbCrLf)
+           Click(tab.mnuInsert)
+           showsRows()
+           ' Nd of row 2 typed over and left
+           grid.CurrentCell = New DataGridCell(1, 1)
+           box(1, 1).Text = "777"
+           grid.CurrentCell = New DataGridCell(0, 1)
+           Assert.Equal({100.0, 777.0}, {loads(0).N, loads(1).N})
+           IO.File.Delete([Global].StartupPath & "input")
+           Calculate(inp)
+           Assert.Contains("    1  -777000.", IO.File.ReadAllText([Global].StartupPath & "input"))
+         End Sub)
+  End Sub
+
+  <Fact>
   Public Sub LoadCaseWizardsBuildTheTableRowsAndAWrongFormulaGivesItsErrorText()
     OnUi(Sub()
            Dim f As frmMain = MainWindow()
