@@ -19,12 +19,16 @@ Public Class StartTests
   <Fact>
   Public Sub AbbrechenOnTheSplashEndsTheProgramCleanly()
     Dim psi As New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "HCC.Tests.exe") & """") With {.UseShellExecute = False, .RedirectStandardError = True}
+    ' settings of its own: a first start
     psi.EnvironmentVariables("HOME") = IO.Path.Combine(IO.Path.GetTempPath, "hcc-start-" & Process.GetCurrentProcess.Id)
+    psi.EnvironmentVariables("XDG_CONFIG_HOME") = IO.Path.Combine(psi.EnvironmentVariables("HOME"), ".config")
     Using p As Process = Process.Start(psi)
-      Dim err As String = p.StandardError.ReadToEnd
-      Assert.True(p.WaitForExit(60000))
-      Assert.DoesNotContain("overflow", err)
-      Assert.DoesNotContain("Exception", err)
+      Dim err As Threading.Tasks.Task(Of String) = p.StandardError.ReadToEndAsync
+      Dim ended As Boolean = p.WaitForExit(60000)
+      If Not ended Then p.Kill()
+      Assert.True(ended)
+      Assert.DoesNotContain("overflow", err.Result)
+      Assert.DoesNotContain("Exception", err.Result)
       Assert.Equal(0, p.ExitCode)
     End Using
   End Sub
