@@ -1,6 +1,6 @@
 Namespace HCC
   ''' <summary>
-  ''' Values that the forms and the calculation name unqualified or through Imports HCC.HCCGlobal.
+  ''' Values and helpers that the forms and the calculation name unqualified or through Imports HCC.HCCGlobal.
   ''' </summary>
   Public Module HCCGlobal
     ''' <summary>
@@ -16,5 +16,14 @@ Namespace HCC
         Return [Global].StartupPath
       End Get
     End Property
+
+    ''' <summary>
+    ''' Called before a grid's table style is replaced: Mono's grid keeps the replaced style's edit
+    ''' box on it, showing the old text over the rows read again (ending the edit does not hide a
+    ''' box opened while the form was hidden).
+    ''' </summary>
+    Public Sub HideEditBox(ByVal Grid As DataGrid)
+      If Grid.TableStyles.Count > 0 Then CType(Grid.TableStyles(0).GridColumnStyles(Grid.CurrentCell.ColumnNumber), DataGridTextBoxColumn).TextBox.Hide()
+    End Sub
   End Module
 End Namespace

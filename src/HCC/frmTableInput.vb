@@ -223,9 +223,7 @@ Public Class frmTableInput
         TableStyle_1.GridColumnStyles.Add(Col_5)
         TableStyle_1.GridColumnStyles.Add(Col_6)
 
-        ' Mono's grid keeps the replaced style's edit box on it, showing the old text over the rows
-        ' read again (ending the edit does not hide a box opened while the form was hidden).
-        If DataGrid_LoadTable.TableStyles.Count > 0 Then CType(DataGrid_LoadTable.TableStyles(0).GridColumnStyles(DataGrid_LoadTable.CurrentCell.ColumnNumber), DataGridTextBoxColumn).TextBox.Hide()
+        HideEditBox(DataGrid_LoadTable)
         DataGrid_LoadTable.TableStyles.Clear()
         DataGrid_LoadTable.TableStyles.Add(TableStyle_1)
         ' The list does not report added or removed rows; a grid on the screen reads it again here
