@@ -569,6 +569,7 @@ Public Class Status
         Next
 
         _SumStatus = False
+        _MinBolt = String.Empty
 
         ' In AUTO mode the first bolt in file order whose checks all pass is taken, so which bolt
         ' counts as smallest rests on the order of the "H" blocks in the file. Writing its caption
@@ -630,6 +631,7 @@ Public Class Status
         ' Encoding.Default is the system ANSI code page, so the file must be written in that code
         ' page.
         pFile = New System.IO.StreamReader(FileName, System.Text.Encoding.Default)
+        Try
 
         Do
 
@@ -689,7 +691,9 @@ Public Class Status
 
         Loop
 
-        pFile.Close()
+        Finally
+            pFile.Close()
+        End Try
 
         GetSumStatus()
 
