@@ -1007,8 +1007,8 @@ Namespace HCC
 
             Try
                 ' Records are fixed-width lines, with the name in the first 25 characters and
-                ' 10-character fields after it. If the file is missing or no record matches, d_B,
-                ' l_B, dr_B and B stay 0. The checks below then run against zero sizes.
+                ' 10-character fields after it. If no record matches, d_B, l_B, dr_B and B stay 0
+                ' and the checks below run against zero sizes. A file that cannot be read fails.
                 FileOpen(1, StartupPath & "dalnono.bib", OpenMode.Input)
                 Do While EOF(1) = False
                     ' Input reads one comma-delimited field, so a record that contains a comma
@@ -1030,6 +1030,8 @@ Namespace HCC
 
             Catch a As Exception
                 Treat = "Fehler"
+                _msgList.SetError(MSGnr, String.Format(_msgText(0), "dalnono.bib"))
+                Return False
             Finally
                 FileClose(1)
             End Try
@@ -1347,9 +1349,9 @@ Namespace HCC
                         Me.msgList.SetError(String.Format(_msgText(5), "r"))
                     End If
             End Select
-            ' The return value depends only on _CheckMsgText. A check fails the result only if it
-            ' appends a token there. The bond-length warning and the reinforcement count error add
-            ' messages without changing the return value.
+            ' Apart from a failed library read, the return value depends only on _CheckMsgText. A
+            ' check fails the result only if it appends a token there. The bond-length warning and
+            ' the reinforcement count error add messages without changing the return value.
             If _CheckMsgText.Length > 0 Then
                 _msgList.SetError(MSGnr, String.Format(_msgText(0), _CheckMsgText))
             End If
@@ -1981,7 +1983,7 @@ Namespace HCC
 
                 'Montagelasten anfügen
                 Dim BetFak, Windfak As Double
-                _MontageLoadTable.Add(New LoadCase)
+                If _MontageLoadTable.Count < 1 Then _MontageLoadTable.Add(New LoadCase)
                 ' Only entries 0 and 1 of the erection table are written. They hold the values of
                 ' the current bolt pass and are rewritten on every pass.
                 With _MontageLoadTable(0)
@@ -2033,7 +2035,7 @@ Namespace HCC
                     Next
                 End With
 
-                _MontageLoadTable.Add(New LoadCase)
+                If _MontageLoadTable.Count < 2 Then _MontageLoadTable.Add(New LoadCase)
                 With _MontageLoadTable(1)
                     'Montagelastfall wird in Differenz gerechnet EG & WindY1
                     m = m + 1
@@ -2266,7 +2268,7 @@ Namespace HCC
                                         .Definitive_LoadCase = j
                                     End If
                                     ' Any mode above 0.01 counts as active for the report list.
-                                    If .Status(j)(m) > 0.01 Then _
+                                    If .Status(j)(m) > 0.01 And Not .FailureList.Contains(CType(m, eFailureMode)) Then _
                                         .FailureList.Add(CType(m, eFailureMode))
                                 Next
                             Next
