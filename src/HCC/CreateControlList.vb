@@ -25,7 +25,7 @@ Public Class CreateControlList
             ' position in different submenus produce identical keys.
             MenuItemList.Add(String.Format("mnu_{0}={1}", objItem.Index.ToString, objItem.Text))
 
-            WriteMenuItems(objItem)
+            GetMenuItems(objItem)
         Next
     End Sub
 
