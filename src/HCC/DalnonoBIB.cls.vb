@@ -200,9 +200,9 @@ Namespace HCC
 
 		''' <summary>
 		''' Looks up BName in the fixed-width catalogue dalnono.bib in the startup path. Only the
-		''' first record whose first 25 characters, trimmed, equal BName is used. A missing file, a
-		''' missing name or any read or parse error is swallowed, and fields not reached keep the
-		''' zero set by Clear.
+		''' first record whose first 25 characters, trimmed, equal BName is used. A missing name
+		''' leaves every field at the zero set by Clear. A missing file or any read or parse error
+		''' clears all fields and is passed on to the caller.
 		''' </summary>
 		Sub Load(ByVal BName As String)
 			Dim RecordFound As Integer
@@ -271,6 +271,8 @@ Namespace HCC
 
 			Catch ex As Exception
 				myString = "Fehler"
+				Clear()
+				Throw
 			Finally
 				FileClose(1)
 			End Try
