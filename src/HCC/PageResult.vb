@@ -309,8 +309,8 @@ Public Class PageResult
           End If
           If Row_bis < SelectedBoltResults.Result.Count - 1 Then
             .NewPage()
-            ' Continuation pages are measured from the new cursor without the header band height.
-            RowCountPerPage = Int((.ClientBound.Top + .ClientBound.Height - .Current.Y) / _h_Row) - 5
+            ' Continuation pages are measured from the new cursor less the header band height.
+            RowCountPerPage = Int((.ClientBound.Top + .ClientBound.Height - .Current.Y - Table.HeadColCombineHeight) / _h_Row) - 5
             Row_von = Row_bis + 1
           Else
             Row_von = _Calculation.DataLoadTable.Count + 1
@@ -508,7 +508,7 @@ Public Class PageResult
               _PageFrame.OutTextRowf(g, String.Format("     h_ef [mm] </tab[30]/>= {0} </tab[60]/>f_cc [N/mm²] </tab[85]/>= {1}", .h_ef.ToString("0.00"), .f_cc.ToString("0.00")))
               _PageFrame.OutTextRowf(g, String.Format("     A_c,Nb [mm²] </tab[30]/>= {0} </tab[60]/>A_c,Nb^0   [mm²] </tab[85]/>= {1}", .A_c_Nb.ToString("0.00"), .A_c_Nb0.ToString("0.00")))
               _PageFrame.OutTextRowf(g, String.Format("     c_1 [mm] </tab[30]/>= {0} </tab[60]/>d_1 [mm] </tab[85]/>= {1}", .c_1.ToString("0.00"), .d_1.ToString("0.00")))
-              _PageFrame.OutTextRowf(g, String.Format("     psi_s,Nb </tab[30]/>= {0} </tab[60]/>psi_ec1,N </tab[85]/>= {1}", .psi_s_Nb.ToString("0.00"), .psi_ec1_Nb.ToString("0.00")))
+              _PageFrame.OutTextRowf(g, String.Format("     psi_s,Nb </tab[30]/>= {0} </tab[60]/>psi_ec1,Nb </tab[85]/>= {1}", .psi_s_Nb.ToString("0.00"), .psi_ec1_Nb.ToString("0.00")))
               _PageFrame.OutTextRowf(g, String.Format("     psi_ec2,Nb </tab[30]/>= {0} </tab[60]/>gamma_M,c </tab[85]/>= {1}", .psi_ec2_Nb.ToString("0.00"), .gamma_M_c.ToString("0.00")))
               _PageFrame.OutTextRowf(g, String.Format("     N_R,cb [kN] </tab[30]/>= {0} </tab[60]/>N_S,d^g [kN] </tab[85]/>= {1}", .N_R_cb.ToString("0.00"), .N_S_dg.ToString("0.00")))
             End With
@@ -586,7 +586,7 @@ Public Class PageResult
             With LoadCaseResult.SHEAR_CC_ConcreteBorderFail
               _PageFrame.OutTextRowf(g, "</ita/" & String.Format("{0} {1}", _txtSec(7), .Orientation) & "/>")
               _PageFrame.OutTextRowf(g, String.Format("     l_f [mm] </tab[30]/>= {0} </tab[60]/>d_nom [mm] </tab[85]/>= {1}", .l_f.ToString("0.00"), .d_nom.ToString("0.00")))
-              _PageFrame.OutTextRowf(g, String.Format("     c_1 [mm] </tab[30]/>= {0} </tab[60]/>f_cc [mm] </tab[85]/>= {1}", .c_1.ToString("0.00"), .f_cc.ToString("0.00")))
+              _PageFrame.OutTextRowf(g, String.Format("     c_1 [mm] </tab[30]/>= {0} </tab[60]/>f_cc [N/mm²] </tab[85]/>= {1}", .c_1.ToString("0.00"), .f_cc.ToString("0.00")))
               _PageFrame.OutTextRowf(g, String.Format("     V_Rk,c^0 [kN] </tab[30]/>= {0} </tab[60]/>A_c,V [mm²] </tab[85]/>= {1}", .V_Rk_c0.ToString("0.00"), .A_c_V.ToString("0.00")))
               _PageFrame.OutTextRowf(g, String.Format("     A_c,V^0 [mm²] </tab[30]/>= {0} </tab[60]/>psi_s,V </tab[85]/>= {1}", .A_c_V0.ToString("0.00"), .psi_s_V.ToString("0.00")))
               _PageFrame.OutTextRowf(g, String.Format("     psi_h,V </tab[30]/>= {0} </tab[60]/>psi_a,V </tab[85]/>= {1}", .psi_h_V.ToString("0.00"), .psi_a_V.ToString("0.00")))
@@ -683,9 +683,10 @@ Public Class PageResult
       ' The box is painted only on the page being printed. The heading text still advances the
       ' cursor on every page.
       If (.Page = .PageOfRow(.Row)) Then
-        Dim br_HF As New SolidBrush(Color.WhiteSmoke)
-        g.FillRectangle(br_HF, x_HF + 0.2!, y_HF, .ClientBound.Width - 0.4!, .HeightRow)
-        g.DrawRectangle(New Pen(Color.Black, 0.2), x_HF + 0.2!, y_HF, .ClientBound.Width - 0.4!, .HeightRow)
+        Using br_HF As New SolidBrush(Color.WhiteSmoke), pen_HF As New Pen(Color.Black, 0.2)
+          g.FillRectangle(br_HF, x_HF + 0.2!, y_HF, .ClientBound.Width - 0.4!, .HeightRow)
+          g.DrawRectangle(pen_HF, x_HF + 0.2!, y_HF, .ClientBound.Width - 0.4!, .HeightRow)
+        End Using
       End If
       .OutTextRowf(g, " </BOLD/" & text & "/>  ")
       .OutTextRow()
@@ -1037,13 +1038,13 @@ Public Class PageResult
           .Row -= 5
           Select Case _Calculation.Bolzen_Typ
             Case eBolzenTyp.HAB_H
-              g.DrawImage(New Bitmap(Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".hab_h.jpg")), .Current.X, .Current.Y, 50, 37)
+              DrawResourceImage(g, ".hab_h.jpg", .Current.X, .Current.Y, 50, 37)
             Case eBolzenTyp.HAB_MH
-              g.DrawImage(New Bitmap(Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".hab_hm.jpg")), .Current.X, .Current.Y, 50, 37)
+              DrawResourceImage(g, ".hab_hm.jpg", .Current.X, .Current.Y, 50, 37)
             Case eBolzenTyp.HAB_MS
-              g.DrawImage(New Bitmap(Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".hab_sm.jpg")), .Current.X, .Current.Y, 50, 37)
+              DrawResourceImage(g, ".hab_sm.jpg", .Current.X, .Current.Y, 50, 37)
             Case eBolzenTyp.HAB_S
-              g.DrawImage(New Bitmap(Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".hab_s.jpg")), .Current.X, .Current.Y, 50, 37)
+              DrawResourceImage(g, ".hab_s.jpg", .Current.X, .Current.Y, 50, 37)
           End Select
           .Row += 5
         End If
@@ -1414,13 +1415,13 @@ Public Class PageResult
           x_ = .ClientBound.Width / 2.0F + 10.0F
           Select Case _Calculation.Bolzen_Typ
             Case eBolzenTyp.HAB_H
-              g.DrawImage(New Bitmap(Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".Hab_hFU.jpg")), .ClientBound.Left + x_, .Current.Y, 75.0!, 56.0!)
+              DrawResourceImage(g, ".Hab_hFU.jpg", .ClientBound.Left + x_, .Current.Y, 75.0!, 56.0!)
             Case eBolzenTyp.HAB_MH
-              g.DrawImage(New Bitmap(Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".Hab_hmFU.jpg")), .ClientBound.Left + x_, .Current.Y, 75.0!, 56.0!)
+              DrawResourceImage(g, ".Hab_hmFU.jpg", .ClientBound.Left + x_, .Current.Y, 75.0!, 56.0!)
             Case eBolzenTyp.HAB_MS
-              g.DrawImage(New Bitmap(Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".Hab_smFU.jpg")), .ClientBound.Left + x_, .Current.Y, 75.0!, 56.0!)
+              DrawResourceImage(g, ".Hab_smFU.jpg", .ClientBound.Left + x_, .Current.Y, 75.0!, 56.0!)
             Case eBolzenTyp.HAB_S
-              g.DrawImage(New Bitmap(Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".Hab_sFU.jpg")), .ClientBound.Left + x_, .Current.Y, 75.0!, 56.0!)
+              DrawResourceImage(g, ".Hab_sFU.jpg", .ClientBound.Left + x_, .Current.Y, 75.0!, 56.0!)
           End Select
           ' Moves the cursor below the 56 mm product picture, measured from the top of the bolt
           ' plan.
@@ -1468,6 +1469,13 @@ Public Class PageResult
       End With
     End If
 
+  End Sub
+  Private Sub DrawResourceImage(ByVal g As Graphics, ByVal Name As String, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single)
+    Using s As System.IO.Stream = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & Name)
+      Using bmp As New Bitmap(s)
+        g.DrawImage(bmp, x, y, w, h)
+      End Using
+    End Using
   End Sub
   ''' <summary>
   ''' Prints the parts list: all positions, then the HAB and/or HCC totals as chosen by SelectTyp.
