@@ -139,7 +139,7 @@ Public Class RGraphicPLAN_DL
                     Case 2, 4, 8
                         _DimensionalLine = New vp_Dimensional_Line(Me.Viewport)
                         Add(_DimensionalLine)
-                        _DimensionalLine.SetValue(Right, _ColumMin.Y + _h, Right, (_ColumMax.Y + _ColumMin.Y) / 2, "v2")
+                        _DimensionalLine.SetValue(Right, _ColumMin.Y + _h, Right, (_ColumMax.Y + _ColumMin.Y) / 2, "v1")
                         _DimensionalLine = New vp_Dimensional_Line(Me.Viewport)
                         Add(_DimensionalLine)
                         _DimensionalLine.SetValue(Right, (_ColumMax.Y + _ColumMin.Y) / 2, Right, _ColumMax.Y - _h, "v2")
