@@ -947,7 +947,7 @@ Public Class RGraphicPLAN_Shoes
                     Case 2, 4, 8
                         Bemassung_Line = New vp_Dimensional_Line(Viewport)
                         Add(Bemassung_Line)
-                        Bemassung_Line.SetValue(D1, _ColumMin.Y + ModH, D1, (_ColumMax.Y + _ColumMin.Y) / 2, "v2")
+                        Bemassung_Line.SetValue(D1, _ColumMin.Y + ModH, D1, (_ColumMax.Y + _ColumMin.Y) / 2, "v1")
                         Bemassung_Line = New vp_Dimensional_Line(Viewport)
                         Add(Bemassung_Line)
                         Bemassung_Line.SetValue(D1, (_ColumMax.Y + _ColumMin.Y) / 2, D1, _ColumMax.Y - ModH, "v2")
