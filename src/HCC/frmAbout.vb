@@ -70,8 +70,9 @@ Public Class frmAbout
     End Sub
 
     Private Sub BtnInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnInfo.Click
-        Dim fmr As New HDFrame.frmLinkedAssemblies
-        fmr.ShowDialog()
+        Using fmr As New HDFrame.frmLinkedAssemblies
+            fmr.ShowDialog()
+        End Using
     End Sub
 
 #End Region
