@@ -215,8 +215,12 @@ Public Class ProjectTests
            Dim comp As StructureElement = d.RootComponent.List(0)
            SelectNode(f, comp)
            wc.txtCaption.Text = "Achse A" : wc.txtDescription.Text = "Innenstützen"
+           Dim project As String = d.Project.Text
            SelectNode(f, d.Project)
            Assert.Equal({"Achse A", "Innenstützen"}, {comp.Text, CType(comp, StructureComponent).Comment})
+           ' The caption box left after another element was selected does not rename that one.
+           Invoke(wc, "txtCaption_LostFocus", wc.txtCaption, EventArgs.Empty)
+           Assert.Equal(project, d.Project.Text)
            Assert.Equal("Achse A", Tree(f).Nodes(0).Nodes(0).Text)
            wc.txtCaption.Text = "" : wc.txtDescription.Text = ""
            SelectNode(f, comp)

@@ -15,6 +15,7 @@ Public Class frmComponent
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        SetLanguage()
 
     End Sub
 
@@ -62,7 +63,7 @@ Public Class frmComponent
     Private Sub txtCaption_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCaption.LostFocus
         ' Only the caption is written when focus leaves; the description reaches the model when
         ' the selection changes.
-        _Data.SelectedElement.Text = txtCaption.Text
+        If TypeOf _Data.SelectedElement Is StructureComponent Then _Data.SelectedElement.Text = txtCaption.Text
     End Sub
 #End Region
 
