@@ -232,6 +232,8 @@ Public Class frmGeometry
             .AddIcon(mnuZoomMINUS, 9)
         End With
 
+        SetLanguage()
+
         ' Fills the trees for a calculation finished before the form loaded. Calculation must be
         ' assigned before Load, and later results arrive through IsCalculated.
         RefreshALLTreeView()
@@ -380,6 +382,7 @@ Public Class frmGeometry
         prev.Document = PrintDocument1
         [Global].ConnectPrintButton(prev)
         prev.ShowDialog()
+        prev.Dispose()
 
     End Sub
     Private Function Show_ScaleWindow() As Boolean
