@@ -22,6 +22,8 @@ Partial Public Class frmInput
 		Dim y1 As Integer
 		Dim g As Graphics = Graphics.FromImage(_frmSkizze.bkBitmap)
 		Dim rec As Rectangle
+		Dim pen3 As New Pen(Color.Black, 3)
+		Dim fnt As New Font("Arial", 12)
 
 		' Convert.ToInt32 rounds halves to even, so a 301 px wide box gives x1 = 150, not 151. The
 		' column is a 40 px square or circle centred on (x1, y1).
@@ -31,68 +33,70 @@ Partial Public Class frmInput
 
 		g.Clear(Color.White)
 		If rund = False Then
-			g.FillRectangle(New SolidBrush(Color.DarkGray), rec)
-			g.DrawRectangle(New Pen(Color.Black, 3), rec)
+			g.FillRectangle(Brushes.DarkGray, rec)
+			g.DrawRectangle(pen3, rec)
 		Else
-			g.FillEllipse(New SolidBrush(Color.DarkGray), rec)
-			g.DrawEllipse(New Pen(Color.Black, 3), rec)
+			g.FillEllipse(Brushes.DarkGray, rec)
+			g.DrawEllipse(pen3, rec)
 		End If
 
 		'Ursprung
 
-		g.DrawLine(New Pen(Color.Black, 1), 10, y1 + y1 - 10, 50, y1 + y1 - 10)
-		g.DrawLine(New Pen(Color.Black, 1), 40, y1 + y1 - 14, 50, y1 + y1 - 10)
-		g.DrawLine(New Pen(Color.Black, 1), 40, y1 + y1 - 6, 50, y1 + y1 - 10)
-		g.DrawString("x", New Font("Arial", 12), New SolidBrush(Color.Black), 60, y1 + y1 - 25)
-		g.DrawLine(New Pen(Color.Black, 1), 10, y1 + y1 - 10, 10, y1 + y1 - 50)
-		g.DrawLine(New Pen(Color.Black, 1), 6, y1 + y1 - 40, 10, y1 + y1 - 50)
-		g.DrawLine(New Pen(Color.Black, 1), 14, y1 + y1 - 40, 10, y1 + y1 - 50)
-		g.DrawString("y", New Font("Arial", 12), New SolidBrush(Color.Black), 10, y1 + y1 - 75)
+		g.DrawLine(Pens.Black, 10, y1 + y1 - 10, 50, y1 + y1 - 10)
+		g.DrawLine(Pens.Black, 40, y1 + y1 - 14, 50, y1 + y1 - 10)
+		g.DrawLine(Pens.Black, 40, y1 + y1 - 6, 50, y1 + y1 - 10)
+		g.DrawString("x", fnt, Brushes.Black, 60, y1 + y1 - 25)
+		g.DrawLine(Pens.Black, 10, y1 + y1 - 10, 10, y1 + y1 - 50)
+		g.DrawLine(Pens.Black, 6, y1 + y1 - 40, 10, y1 + y1 - 50)
+		g.DrawLine(Pens.Black, 14, y1 + y1 - 40, 10, y1 + y1 - 50)
+		g.DrawString("y", fnt, Brushes.Black, 10, y1 + y1 - 75)
 
 		' The a and b dimension lines measure the 40 px column. _MLine_Outstand extends each one
 		' past its extension lines.
 		If a = True Then
-			g.DrawLine(New Pen(Color.Red, 1), x1 - 20 - _MLine_Outstand, y1 - 100, x1 + 20 + _MLine_Outstand, y1 - 100)
-			g.DrawLine(New Pen(Color.Red, 1), x1 - 20, y1 - 65, x1 - 20, y1 - 110)
-			g.DrawLine(New Pen(Color.Red, 1), x1 + 20, y1 - 65, x1 + 20, y1 - 110)
-			g.DrawString("a", New Font("Arial", 12), New SolidBrush(Color.Black), x1 - 8, y1 - 120)
+			g.DrawLine(Pens.Red, x1 - 20 - _MLine_Outstand, y1 - 100, x1 + 20 + _MLine_Outstand, y1 - 100)
+			g.DrawLine(Pens.Red, x1 - 20, y1 - 65, x1 - 20, y1 - 110)
+			g.DrawLine(Pens.Red, x1 + 20, y1 - 65, x1 + 20, y1 - 110)
+			g.DrawString("a", fnt, Brushes.Black, x1 - 8, y1 - 120)
 		End If
 		If b = True Then
-			g.DrawLine(New Pen(Color.Red, 1), x1 + 100, y1 - 20 - _MLine_Outstand, x1 + 100, y1 + 20 + _MLine_Outstand)
-			g.DrawLine(New Pen(Color.Red, 1), x1 + 65, y1 - 20, x1 + 110, y1 - 20)
-			g.DrawLine(New Pen(Color.Red, 1), x1 + 65, y1 + 20, x1 + 110, y1 + 20)
-			g.DrawString("b", New Font("Arial", 12), New SolidBrush(Color.Black), x1 + 105, y1 - 10)
+			g.DrawLine(Pens.Red, x1 + 100, y1 - 20 - _MLine_Outstand, x1 + 100, y1 + 20 + _MLine_Outstand)
+			g.DrawLine(Pens.Red, x1 + 65, y1 - 20, x1 + 110, y1 - 20)
+			g.DrawLine(Pens.Red, x1 + 65, y1 + 20, x1 + 110, y1 + 20)
+			g.DrawString("b", fnt, Brushes.Black, x1 + 105, y1 - 10)
 		End If
 		' l, r, o and u each draw a foundation edge 60 px from the centre, plus a dimension from
 		' that edge to the column face (60 - 20 = 40 px).
 		If l = True Then
-			g.DrawLine(New Pen(Color.Black, 3), x1 - 60, y1 - 60, x1 - 60, y1 + 60)
-			g.DrawLine(New Pen(Color.Red, 1), x1 - 60 - _MLine_Outstand, y1 + 100, x1 - 20 + _MLine_Outstand, y1 + 100)
-			g.DrawLine(New Pen(Color.Red, 1), x1 - 60, y1 + 65, x1 - 60, y1 + 110)
-			g.DrawLine(New Pen(Color.Red, 1), x1 - 20, y1 + 65, x1 - 20, y1 + 110)
-			g.DrawString("a1", New Font("Arial", 12), New SolidBrush(Color.Black), x1 - 50, y1 + 80)
+			g.DrawLine(pen3, x1 - 60, y1 - 60, x1 - 60, y1 + 60)
+			g.DrawLine(Pens.Red, x1 - 60 - _MLine_Outstand, y1 + 100, x1 - 20 + _MLine_Outstand, y1 + 100)
+			g.DrawLine(Pens.Red, x1 - 60, y1 + 65, x1 - 60, y1 + 110)
+			g.DrawLine(Pens.Red, x1 - 20, y1 + 65, x1 - 20, y1 + 110)
+			g.DrawString("a1", fnt, Brushes.Black, x1 - 50, y1 + 80)
 		End If
 		If r = True Then
-			g.DrawLine(New Pen(Color.Black, 3), x1 + 60, y1 - 60, x1 + 60, y1 + 60)
-			g.DrawLine(New Pen(Color.Red, 1), x1 + 20 - _MLine_Outstand, y1 + 100, x1 + 60 + _MLine_Outstand, y1 + 100)
-			g.DrawLine(New Pen(Color.Red, 1), x1 + 20, y1 + 65, x1 + 20, y1 + 110)
-			g.DrawLine(New Pen(Color.Red, 1), x1 + 60, y1 + 65, x1 + 60, y1 + 110)
-			g.DrawString("a2", New Font("Arial", 12), New SolidBrush(Color.Black), x1 + 28, y1 + 80)
+			g.DrawLine(pen3, x1 + 60, y1 - 60, x1 + 60, y1 + 60)
+			g.DrawLine(Pens.Red, x1 + 20 - _MLine_Outstand, y1 + 100, x1 + 60 + _MLine_Outstand, y1 + 100)
+			g.DrawLine(Pens.Red, x1 + 20, y1 + 65, x1 + 20, y1 + 110)
+			g.DrawLine(Pens.Red, x1 + 60, y1 + 65, x1 + 60, y1 + 110)
+			g.DrawString("a2", fnt, Brushes.Black, x1 + 28, y1 + 80)
 		End If
 		If o = True Then
-			g.DrawLine(New Pen(Color.Black, 3), x1 - 60, y1 - 60, x1 + 60, y1 - 60)
-			g.DrawLine(New Pen(Color.Red, 1), x1 - 100, y1 - 60 - _MLine_Outstand, x1 - 100, y1 - 20 + _MLine_Outstand)
-			g.DrawLine(New Pen(Color.Red, 1), x1 - 110, y1 - 60, x1 - 65, y1 - 60)
-			g.DrawLine(New Pen(Color.Red, 1), x1 - 110, y1 - 20, x1 - 65, y1 - 20)
-			g.DrawString("a3", New Font("Arial", 12), New SolidBrush(Color.Black), x1 - 126, y1 - 50)
+			g.DrawLine(pen3, x1 - 60, y1 - 60, x1 + 60, y1 - 60)
+			g.DrawLine(Pens.Red, x1 - 100, y1 - 60 - _MLine_Outstand, x1 - 100, y1 - 20 + _MLine_Outstand)
+			g.DrawLine(Pens.Red, x1 - 110, y1 - 60, x1 - 65, y1 - 60)
+			g.DrawLine(Pens.Red, x1 - 110, y1 - 20, x1 - 65, y1 - 20)
+			g.DrawString("a3", fnt, Brushes.Black, x1 - 126, y1 - 50)
 		End If
 		If u = True Then
-			g.DrawLine(New Pen(Color.Black, 3), x1 - 60, y1 + 60, x1 + 60, y1 + 60)
-			g.DrawLine(New Pen(Color.Red, 1), x1 - 100, y1 + 20 - _MLine_Outstand, x1 - 100, y1 + 60 + _MLine_Outstand)
-			g.DrawLine(New Pen(Color.Red, 1), x1 - 110, y1 + 60, x1 - 65, y1 + 60)
-			g.DrawLine(New Pen(Color.Red, 1), x1 - 110, y1 + 20, x1 - 65, y1 + 20)
-			g.DrawString("a4", New Font("Arial", 12), New SolidBrush(Color.Black), x1 - 126, y1 + 30)
+			g.DrawLine(pen3, x1 - 60, y1 + 60, x1 + 60, y1 + 60)
+			g.DrawLine(Pens.Red, x1 - 100, y1 + 20 - _MLine_Outstand, x1 - 100, y1 + 60 + _MLine_Outstand)
+			g.DrawLine(Pens.Red, x1 - 110, y1 + 60, x1 - 65, y1 + 60)
+			g.DrawLine(Pens.Red, x1 - 110, y1 + 20, x1 - 65, y1 + 20)
+			g.DrawString("a4", fnt, Brushes.Black, x1 - 126, y1 + 30)
 		End If
+		pen3.Dispose()
+		fnt.Dispose()
 
 
 		' Drawing goes into bkBitmap. The Graphics is disposed and the picture box is invalidated
@@ -126,19 +130,23 @@ Partial Public Class frmInput
 		Polygon(7) = New Point(x1 - 80, y1 + 60)
 
 
+		Dim pen3 As New Pen(Color.Black, 3)
+		Dim fnt As New Font("Arial", 12)
 		g.Clear(Color.White)
-		g.FillPolygon(New SolidBrush(Color.DarkGray), Polygon)
-		g.DrawPolygon(New Pen(Color.Black, 3), Polygon)
+		g.FillPolygon(Brushes.DarkGray, Polygon)
+		g.DrawPolygon(pen3, Polygon)
 
-		g.DrawLine(New Pen(Color.Red, 1), x1 - 120, y1 + 60 - _MLine_Outstand, x1 - 120, y1 + 80 + _MLine_Outstand)
-		g.DrawLine(New Pen(Color.Red, 1), x1 - 130, y1 + 60, x1 - 85, y1 + 60)
-		g.DrawLine(New Pen(Color.Red, 1), x1 - 130, y1 + 80, x1 - 65, y1 + 80)
-		g.DrawString("k", New Font("Arial", 12), New SolidBrush(Color.Black), x1 - 140, y1 + 60)
+		g.DrawLine(Pens.Red, x1 - 120, y1 + 60 - _MLine_Outstand, x1 - 120, y1 + 80 + _MLine_Outstand)
+		g.DrawLine(Pens.Red, x1 - 130, y1 + 60, x1 - 85, y1 + 60)
+		g.DrawLine(Pens.Red, x1 - 130, y1 + 80, x1 - 65, y1 + 80)
+		g.DrawString("k", fnt, Brushes.Black, x1 - 140, y1 + 60)
 
-		g.DrawLine(New Pen(Color.Red, 1), x1 - 80 - _MLine_Outstand, y1 + 120, x1 - 60 + _MLine_Outstand, y1 + 120)
-		g.DrawLine(New Pen(Color.Red, 1), x1 - 80, y1 + 65, x1 - 80, y1 + 130)
-		g.DrawLine(New Pen(Color.Red, 1), x1 - 60, y1 + 85, x1 - 60, y1 + 130)
-		g.DrawString("k", New Font("Arial", 12), New SolidBrush(Color.Black), x1 - 77, y1 + 123)
+		g.DrawLine(Pens.Red, x1 - 80 - _MLine_Outstand, y1 + 120, x1 - 60 + _MLine_Outstand, y1 + 120)
+		g.DrawLine(Pens.Red, x1 - 80, y1 + 65, x1 - 80, y1 + 130)
+		g.DrawLine(Pens.Red, x1 - 60, y1 + 85, x1 - 60, y1 + 130)
+		g.DrawString("k", fnt, Brushes.Black, x1 - 77, y1 + 123)
+		pen3.Dispose()
+		fnt.Dispose()
 
 		g.Dispose()
 		_frmSkizze.PBox_Skizze.Invalidate()
