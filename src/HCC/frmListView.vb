@@ -259,6 +259,7 @@ Namespace HCC
                     MyProcess.StartInfo.Arguments = StartupPath & TreeView1.SelectedNode.Text
                     MyProcess.StartInfo.FileName = "notepad.exe"
                     MyProcess.Start()
+                    MyProcess.Dispose()
                 End If
             End If
         End Sub
