@@ -242,7 +242,7 @@ Public Class frmLoadCaseWizard_1
     End Sub
 
     Private Sub Btn_Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Help.Click
-        System.Windows.Forms.Help.ShowHelp(Me, _Language.HelpFile, HelpNavigator.Topic, 1333)
+        System.Windows.Forms.Help.ShowHelp(Me, _Language.HelpFile, HelpNavigator.TopicId, 1333)
     End Sub
 
     Private Sub frmLoadCaseWizard_1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
