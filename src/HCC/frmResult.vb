@@ -255,7 +255,9 @@ Partial Public Class frmResult
             Next col
         Next r
 
+        Dim OldImage As Image = PictureBox1.Image
         PictureBox1.Image = bm
+        If Not OldImage Is Nothing Then OldImage.Dispose()
 
         g.Dispose()
         PictureBox1.Height = bm.Height
