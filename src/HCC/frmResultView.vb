@@ -404,7 +404,7 @@ Public Class frmResultView
                     _RTF.OutText("     c_1        [mm] =" & .c_1.ToString("0.00").PadLeft(16) & _
                                     "    d_1         [mm] =" & .d_1.ToString("0.00").PadLeft(16), True)
                     _RTF.OutText("     psi_s,Nb        =" & .psi_s_Nb.ToString("0.00").PadLeft(16) & _
-                                    "    psi_ec1,N        =" & .psi_ec1_Nb.ToString("0.00").PadLeft(16), True)
+                                    "    psi_ec1,Nb       =" & .psi_ec1_Nb.ToString("0.00").PadLeft(16), True)
                     _RTF.OutText("     psi_ec2,Nb      =" & .psi_ec2_Nb.ToString("0.00").PadLeft(16) & _
                                     "    gamma_M,c        =" & .gamma_M_c.ToString("0.00").PadLeft(16), True)
                     _RTF.OutText("     N_R,cb     [kN] =" & .N_R_cb.ToString("0.00").PadLeft(16) & _
@@ -499,7 +499,7 @@ Public Class frmResultView
                     _RTF.OutText("     l_f        [mm] =" & .l_f.ToString("0.00").PadLeft(16) & _
                                     "    d_nom       [mm] =" & .d_nom.ToString("0.00").PadLeft(16), True)
                     _RTF.OutText("     c_1        [mm] =" & .c_1.ToString("0.00").PadLeft(16) & _
-                                    "    f_cc        [mm] =" & .f_cc.ToString("0.00").PadLeft(16), True)
+                                    "    f_cc     [N/mm²] =" & .f_cc.ToString("0.00").PadLeft(16), True)
                     _RTF.OutText("     V_Rk,c^0   [kN] =" & .V_Rk_c0.ToString("0.00").PadLeft(16) & _
                                     "    A_c,V      [mm²] =" & .A_c_V.ToString("0.00").PadLeft(16), True)
                     _RTF.OutText("     A_c,V^0   [mm²] =" & .A_c_V0.ToString("0.00").PadLeft(16) & _
