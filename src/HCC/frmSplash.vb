@@ -155,7 +155,9 @@ Public Class frmSplash
 	
 	Private Sub frmSplash_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
 		' Draws a 2 px black frame around the borderless-looking splash.
-		e.Graphics.DrawRectangle(New System.Drawing.Pen(System.Drawing.Color.Black, 2), 1, 1, Me.Width - 2, Me.Height - 2)
+		Using mPen As New System.Drawing.Pen(System.Drawing.Color.Black, 2)
+			e.Graphics.DrawRectangle(mPen, 1, 1, Me.Width - 2, Me.Height - 2)
+		End Using
 	End Sub
 	
 	''' <summary>
@@ -166,7 +168,9 @@ Public Class frmSplash
 		Me._IsCanceled = False
         Me._warten = 1
         ' The preview in the list passes False. True is passed only once the choice is final.
-        Language.Obj.SetLanguage(CType(CType(Me.ImageCombo1.SelectedItem, ImageComboItem).Tag, Language.eLanguage), True)
+        If Me.ImageCombo1.SelectedItem IsNot Nothing Then
+            Language.Obj.SetLanguage(CType(CType(Me.ImageCombo1.SelectedItem, ImageComboItem).Tag, Language.eLanguage), True)
+        End If
     End Sub
 	
 	Private Sub ImageCombo1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageCombo1.SelectedIndexChanged
@@ -214,8 +218,14 @@ Public Class frmSplash
             mGraphic.DrawImage(CType(bm2, System.Drawing.Image), r1, 0, 0, bm2.Width, bm2.Height, GraphicsUnit.Pixel, mDrawAttribut)
             ' The graphics object is released before the bitmap is handed to the picture box.
             mGraphic.Dispose()
+            mDrawAttribut.Dispose()
+            bm2.Dispose()
 
+            Dim mOldImage As System.Drawing.Image = .Image
             .Image = CType(mBitMap, System.Drawing.Image)
+            If mOldImage IsNot Nothing Then
+                mOldImage.Dispose()
+            End If
             .Top = 0
             .Left = 0
             .Width = Me.Width
