@@ -37,9 +37,9 @@ Partial Class frmStatus
 			TabPage_MON.Text = .GetString("TabPage_MON")
 			_spv(0) = .GetString("TVNode_LoadCase")
 			_spv(1) = .GetString("StrStatus_C")
-			' Key "StrStatus_1" fills index 0, so index i - 1 holds key i. The loop stops at the
-			' upper bound 12, so index 12 is never filled here.
-			For i = 1 To _StrStatus.GetUpperBound(0)
+			' Key "StrStatus_1" fills index 0, so index i - 1 holds key i. The loop runs to the
+			' upper bound plus one, so every index up to 12 is filled here.
+			For i = 1 To _StrStatus.GetUpperBound(0) + 1
 				_StrStatus(i - 1) = .GetString("StrStatus_" & i.ToString)
 			Next
 			.Clear()
