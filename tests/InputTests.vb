@@ -87,6 +87,10 @@ Public Class InputTests
            Dim cal As CalHCC = Field(Of CalHCC)(f, "_Calculation")
            Assert.Equal(5, cal.DataLoadTable.Count)
            Assert.Equal(300.0, cal.DataLoadTable(3).N)
+           ' A pasted header row is skipped; the rows below it replace the table.
+           Clipboard.SetDataObject("LF" & vbTab & "N" & vbCrLf & "1" & vbTab & "200" & vbCrLf, True)
+           Invoke(tab, "mnuInsert_Click", tab.mnuInsert, EventArgs.Empty)
+           Assert.Equal({200.0}, Enumerable.Range(0, loads.Count).Select(Function(i) loads(i).N))
          End Sub)
   End Sub
 

@@ -334,22 +334,24 @@ Public Class frmTableInput
         Dim g As Graphics = Graphics.FromImage(_bkBitmap)
         g.Clear(Color.White)
         Dim img As Bitmap = Nothing
+        Dim res As System.IO.Stream = Nothing
         ' Column numbers follow the order of the column styles added in DataCreateTableStyle: 0 is
         ' the description and gets a blank sketch, 1 to 5 are N, Vx, Vy, Mx and My. The resource
         ' names are prefixed with Application.ProductName, so that name must match the assembly's
         ' resource prefix.
         Select Case CType(sender, DataGrid).CurrentCell.ColumnNumber
             Case 1
-                img = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".N_e.jpg"))
+                res = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".N_e.jpg")
             Case 2
-                img = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".vx_e.jpg"))
+                res = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".vx_e.jpg")
             Case 3
-                img = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".vy_e.jpg"))
+                res = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".vy_e.jpg")
             Case 4
-                img = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".mx_e.jpg"))
+                res = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".mx_e.jpg")
             Case 5
-                img = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".My2_e.jpg"))
+                res = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".My2_e.jpg")
         End Select
+        If Not res Is Nothing Then img = New Bitmap(res)
 
         If Not img Is Nothing Then
             ' The image size is in inches (pixels / dpi), scaled uniformly to fit and centred.
@@ -362,7 +364,9 @@ Public Class frmTableInput
             size.Height = size.Height * scale
 
             g.DrawImage(img, (PBox_Skizze.Width - size.Width) / 2, (PBox_Skizze.Height - size.Height) / 2, size.Width, size.Height)
+            img.Dispose()
         End If
+        If Not res Is Nothing Then res.Dispose()
         g.Dispose()
         PBox_Skizze.Invalidate()
     End Sub
@@ -397,11 +401,11 @@ Public Class frmTableInput
             ClipboardTextBox.Text = System.Windows.Forms.Clipboard.GetDataObject().GetData(DataFormats.Text).ToString
             ClipTable.Parse()
 
-            ' Insert replaces all rows; InsertAdd appends to them.
-            If sender Is mnuInsert Then _DataLoadTable.Clear()
-
+            ' Rows with a value that is not a number, such as a header row, are skipped.
+            Dim Pasted As New System.Collections.Generic.List(Of LoadCase)
             For r As Integer = 0 To ClipTable.StringList.Count - 1
                 Dim newLoadCase As New LoadCase
+                Try
                 For c As Integer = 0 To Math.Min(ClipTable.StringList(r).GetUpperBound(0), 5)
                     Select Case c
                         Case 0
@@ -418,7 +422,15 @@ Public Class frmTableInput
                             newLoadCase.My = Convert.ToDouble(ClipTable.StringList(r)(5))
                     End Select
                 Next
-                _DataLoadTable.Add(newLoadCase)
+                Pasted.Add(newLoadCase)
+                Catch ex As FormatException
+                Catch ex As OverflowException
+                End Try
+            Next
+            ' Insert replaces all rows; InsertAdd appends to them.
+            If sender Is mnuInsert AndAlso Pasted.Count > 0 Then _DataLoadTable.Clear()
+            For Each lc As LoadCase In Pasted
+                _DataLoadTable.Add(lc)
             Next
             ' Rebinds the grid and re-reads the wizard selection.
             RestoreTable(_DataElement)
