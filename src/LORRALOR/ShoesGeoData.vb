@@ -150,7 +150,7 @@ Namespace LORRALOR
 			End If
 			' When False, only the selected row changes and the view keeps its old filter.
 			If _WithDataViewRefresh Then
-				If Caption.Length > 0 Then
+				If _SafeCaption.Length > 0 Then
 					_Dv.RowFilter = String.Format("Name = '{0}'", _SafeCaption)
 				Else
 					' An empty caption clears the filter so the view lists every row.
