@@ -11,6 +11,7 @@ Namespace LORRALOR
 
 			'This call is required by the Windows Form Designer.
 			InitializeComponent()
+			SetLanguage()
 
 		End Sub
 
@@ -59,8 +60,8 @@ Namespace LORRALOR
 
 		''' <summary>
 		''' Looks up BName in dalnono.bib, a fixed-width file. Characters 0-24 hold the bolt name
-		''' and 25-34 the type; every record must reach column 249, or Substring throws and listing
-		''' stops.
+		''' and 25-34 the type; every record must reach column 249, or Substring throws, listing stops
+		''' and the error is shown.
 		''' </summary>
 		Public Sub zeig_Bolzen(ByVal BName As String)
 			Dim i As Integer = 0
@@ -126,6 +127,7 @@ Namespace LORRALOR
 				End While
 			Catch ex As Exception
 				zeile = "Fehler"
+				MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 			Finally
 				' File number 1 is closed here whether or not the lookup failed.
 				FileClose(1)
