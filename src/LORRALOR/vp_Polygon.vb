@@ -119,6 +119,7 @@ End Class
 		NewPointDelta(0, -ds)
 		NewPointDelta(-dy, 0)
 		CreateCurve(0, dx + ds, -90, CType(nPoints / 4, Integer))
+		m.Dispose()
 	End Sub
 End Class
 End Namespace
