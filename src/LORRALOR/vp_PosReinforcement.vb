@@ -15,7 +15,7 @@ Public Class vp_PosReinforcement
 		r.Move(-r.Bounds.X + 400, 0)
 		'maße
 		Dim DimLine As vp_Dimensional_Line
-		If TypeOf r Is vp_StirrupReinforcementRectangle Then
+		If r.GetType() Is GetType(vp_StirrupReinforcementRectangle) Then
 			DimLine = New vp_Dimensional_Line(MyBase.Viewport)
 			Me.Add(DimLine)
 			' Width is dimensioned along the top edge, height along the right edge.
