@@ -437,6 +437,7 @@ Partial Public Class frmViewShoes
       printPreviewDlg.Document = PrintDocument1
       [Global].ConnectPrintButton(printPreviewDlg)
       printPreviewDlg.ShowDialog()
+      printPreviewDlg.Dispose()
     End If
   End Sub
 
