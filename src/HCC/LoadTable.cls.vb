@@ -433,6 +433,7 @@ Namespace HCC
 			If System.IO.File.Exists(FileName) = False Then Exit Sub
 			'Read Stream from File
 			Stream = New System.IO.StreamReader(FileName, System.Text.Encoding.Default)
+			Try
 			Do
 				InString = Stream.ReadLine
 				If InString Is Nothing Then Exit Do
@@ -476,7 +477,9 @@ Namespace HCC
 						End If
 				End Select
 			Loop Until InString Is Nothing
-			Stream.Close()
+			Finally
+				Stream.Close()
+			End Try
 		End Sub
 
 		'Berechnet den Punkt aus dem Substring, der hinter dem Doppelpunkt steht
