@@ -353,6 +353,7 @@ Partial Public Class frmInput
         ' Each picture is scaled into a fixed 338 by 248 area at the top left, whatever its own
         ' size. Refresh repaints at once.
         a.DrawImage(ImageBitmap, 0, 0, 338, 248)
+        ImageBitmap.Dispose()
 
         a.Dispose()
         _frmSkizze.PBox_Skizze.Refresh()
@@ -397,6 +398,7 @@ Partial Public Class frmInput
 
         End Select
         a.DrawImage(ImageBitmap, 0, 0, 338, 248)
+        ImageBitmap.Dispose()
         a.Dispose()
 
         _frmSkizze.PBox_Skizze.Refresh()
@@ -432,48 +434,52 @@ Partial Public Class frmInput
         Dim BetonKopf As New Rectangle(mitteh - 20, mitteV - 110, 40, 150)
         Dim Fuge As New Rectangle(mitteh - 20, mitteV + 40, 40, 10)
         Dim BetonFuss As New Rectangle(mitteh - 60, mitteV + 50, 120, 60)
+        Dim pen3 As New Pen(Color.Black, 3)
+        Dim fnt As New Font("Arial", 12)
 
         ' Clearing the bitmap removes any picture drawn before.
         a.Clear(Color.White)
-        a.FillRectangle(New SolidBrush(Color.DarkGray), BetonKopf)
-        a.DrawRectangle(New Pen(Color.Black, 3), BetonKopf)
-        a.FillRectangle(New SolidBrush(Color.Blue), Fuge)
-        a.DrawRectangle(New Pen(Color.Black, 3), Fuge)
-        a.FillRectangle(New SolidBrush(Color.Gray), BetonFuss)
-        a.DrawRectangle(New Pen(Color.Black, 3), BetonFuss)
+        a.FillRectangle(Brushes.DarkGray, BetonKopf)
+        a.DrawRectangle(pen3, BetonKopf)
+        a.FillRectangle(Brushes.Blue, Fuge)
+        a.DrawRectangle(pen3, Fuge)
+        a.FillRectangle(Brushes.Gray, BetonFuss)
+        a.DrawRectangle(pen3, BetonFuss)
 
         ' draw Stb
-        a.DrawLine(New Pen(Color.Black, 3), mitteh - 14, mitteV - 40, mitteh - 14, mitteV + 100)
+        a.DrawLine(pen3, mitteh - 14, mitteV - 40, mitteh - 14, mitteV + 100)
         ' Both bars run from mitteV - 40 to mitteV + 100. They cross the joint and stop 10 pixels
         ' above the foundation bottom, which is the gap dimensioned as c.
-        a.DrawLine(New Pen(Color.Black, 3), mitteh + 14, mitteV - 40, mitteh + 14, mitteV + 100)
+        a.DrawLine(pen3, mitteh + 14, mitteV - 40, mitteh + 14, mitteV + 100)
 
         With a
             If h = True Then
                 ' The h dimension spans column plus joint, mitteV - 110 to mitteV + 50, which is
                 ' 160 pixels. Vertical dimension lines run _MLine_Outstand pixels past both ticks.
-                .DrawLine(New Pen(Color.Red, 1), mitteh + 120, mitteV - 110 - _MLine_Outstand, mitteh + 120, mitteV + 50 + _MLine_Outstand)
-                .DrawLine(New Pen(Color.Red, 1), mitteh + 25, mitteV - 110, mitteh + 130, mitteV - 110)
-                .DrawLine(New Pen(Color.Red, 1), mitteh + 65, mitteV + 50, mitteh + 130, mitteV + 50)
-                .DrawString("h", New Font("Arial", 12), New SolidBrush(Color.Black), mitteh + 100, mitteV - 35)
+                .DrawLine(Pens.Red, mitteh + 120, mitteV - 110 - _MLine_Outstand, mitteh + 120, mitteV + 50 + _MLine_Outstand)
+                .DrawLine(Pens.Red, mitteh + 25, mitteV - 110, mitteh + 130, mitteV - 110)
+                .DrawLine(Pens.Red, mitteh + 65, mitteV + 50, mitteh + 130, mitteV + 50)
+                .DrawString("h", fnt, Brushes.Black, mitteh + 100, mitteV - 35)
             End If
             If d = True Then
                 ' The d dimension spans the foundation height, mitteV + 50 to mitteV + 110, which
                 ' is 60 pixels.
-                .DrawLine(New Pen(Color.Red, 1), mitteh + 120, mitteV + 50 - _MLine_Outstand, mitteh + 120, mitteV + 110 + _MLine_Outstand)
-                .DrawLine(New Pen(Color.Red, 1), mitteh + 65, mitteV + 50, mitteh + 130, mitteV + 50)
-                .DrawLine(New Pen(Color.Red, 1), mitteh + 65, mitteV + 110, mitteh + 130, mitteV + 110)
-                .DrawString("d", New Font("Arial", 12), New SolidBrush(Color.Black), mitteh + 100, mitteV + 70)
+                .DrawLine(Pens.Red, mitteh + 120, mitteV + 50 - _MLine_Outstand, mitteh + 120, mitteV + 110 + _MLine_Outstand)
+                .DrawLine(Pens.Red, mitteh + 65, mitteV + 50, mitteh + 130, mitteV + 50)
+                .DrawLine(Pens.Red, mitteh + 65, mitteV + 110, mitteh + 130, mitteV + 110)
+                .DrawString("d", fnt, Brushes.Black, mitteh + 100, mitteV + 70)
             End If
             If c = True Then
                 ' The c dimension spans the 10 pixels from the bar ends to the foundation bottom.
-                .DrawLine(New Pen(Color.Red, 1), mitteh - 120, mitteV + 100 - _MLine_Outstand, mitteh - 120, mitteV + 110 + _MLine_Outstand)
-                .DrawLine(New Pen(Color.Red, 1), mitteh - 125, mitteV + 100, mitteh - 19, mitteV + 100)
-                .DrawLine(New Pen(Color.Red, 1), mitteh - 125, mitteV + 110, mitteh - 65, mitteV + 110)
-                .DrawString("c", New Font("Arial", 12), New SolidBrush(Color.Black), mitteh - 145, mitteV + 95)
+                .DrawLine(Pens.Red, mitteh - 120, mitteV + 100 - _MLine_Outstand, mitteh - 120, mitteV + 110 + _MLine_Outstand)
+                .DrawLine(Pens.Red, mitteh - 125, mitteV + 100, mitteh - 19, mitteV + 100)
+                .DrawLine(Pens.Red, mitteh - 125, mitteV + 110, mitteh - 65, mitteV + 110)
+                .DrawString("c", fnt, Brushes.Black, mitteh - 145, mitteV + 95)
             End If
         End With
 
+        pen3.Dispose()
+        fnt.Dispose()
         a.Dispose()
         ' Invalidate only queues a repaint, unlike the Refresh used by the picture methods.
         _frmSkizze.PBox_Skizze.Invalidate()
