@@ -1,7 +1,7 @@
-''' <summary>Issue 5: the calculation from the input form and every result view.</summary>
+''' <summary>The calculation from the input form and every result view.</summary>
 Public Class CalculationTests
 
-  ''' <summary>The example of GAPS §6.1 in the input form: a = b = 0.40, h = 5.00, wind 1.00 and
+  ''' <summary>The example in the input form: a = b = 0.40, h = 5.00, wind 1.00 and
   ''' self weight on, s0 = 1.35, Z row N = 5; one design row N = -500, Mx = 60, Vx = 10; layout 1,
   ''' HAB H, Auto.</summary>
   Private Shared Function Example(ByVal f As frmMain) As frmInput
@@ -48,7 +48,7 @@ Public Class CalculationTests
            Dim w As frmInput = Example(f)
            IO.File.Delete(SolverFile("input"))
            Calc(w)
-           ' GAPS §6.1: EG = 27.00 kN; M1 N 22.00, My 6.75, Vx 2.70; M2 swaps Mx/My and Vx/Vy.
+           ' EG = 27.00 kN; M1 N 22.00, My 6.75, Vx 2.70; M2 swaps Mx/My and Vx/Vy.
            Dim input() As String = IO.File.ReadAllLines(SolverFile("input"))
            Assert.Equal(5, input.Count(Function(l) l = "    2    22000.        0.  6750000.     2700.        0.        0.        0.      1.40"))
            Assert.Equal(5, input.Count(Function(l) l = "    2    22000.  6750000.        0.        0.     2700.        0.        0.      1.40"))
@@ -111,7 +111,7 @@ Public Class CalculationTests
            w.a_NumEdit.Value = "0.2"
            w.LocalData.Loads(0).N = -100 : w.LocalData.Loads(0).Mx = 10
            Dim c As CalHCC = Calc(w)
-           ' GAPS §6.3: 200 < 2 x 112 + 10 for the shoes of HAB H16; the summary comes first.
+           ' 200 < 2 x 112 + 10 for the shoes of HAB H16; the summary comes first.
            Assert.Equal("HAB H16", c.SelectedBolt.Caption)
            Assert.Equal({"Geometrie nicht zulässig, bitte Eingabe prüfen: a ", "Stützenseite a ist zu schmal für die Stützenschuhe (k)."},
                         c.msgList.Errors.Cast(Of MessageID).Select(Function(m) m.Text))
@@ -126,7 +126,7 @@ Public Class CalculationTests
            c.Clear()
            c.Stu_a = 0.4 : c.Stu_b = 0 : c.Art_Bef = 9 : c.KoSta = 1 : c.Fu_d = 0.8 : c.deltaCover = 0
            c.l_ja = 0 : c.r_ja = 0 : c.o_ja = 0 : c.u_ja = 0
-           ' GAPS §6.3: at most 12 shoes of HAB H16 fit on a round column of 0.40.
+           ' At most 12 shoes of HAB H16 fit on a round column of 0.40.
            c.CircleColumn_ReinCount = 12
            Assert.True(c.check_ab_ar("HAB H16"))
            Assert.Equal(0, c.msgList.Errors.Count)
@@ -143,7 +143,7 @@ Public Class CalculationTests
          End Sub)
   End Sub
 
-  ''' <summary>GAPS §6.4 to 6.6 on solver files written by hand.</summary>
+  ''' <summary>Decisive case, bolt name and anchor forces on solver files written by hand.</summary>
   <Fact>
   Public Sub DecisiveCaseBoltNameAndAnchorForcesFromTheSolverFiles()
     OnUi(Sub()

@@ -1,6 +1,6 @@
 Imports LORRALOR
 
-''' <summary>Issue 8: the input form, its load table and wizards, the options, PLUS, help and info dialogs, the crash dialog.</summary>
+''' <summary>The input form, its load table and wizards, the options, PLUS, help and info dialogs, the crash dialog.</summary>
 Public Class InputTests
   ''' <summary>File > New; the input form with one zeroed load row and no wizard (New keeps the old table).</summary>
   Private Shared Function NewInput(ByVal f As frmMain) As frmInput
