@@ -7,7 +7,7 @@ Public Class InputTests
     Field(Of SolutionData)(f, "_Data").Changed = False
     Click(f.mnuNew)
     Dim inp As frmInput = Field(Of frmInput)(f, "wInput")
-    Field(Of frmTableInput)(inp, "wTableInput").ClearLoadTableXXX()
+    Field(Of frmTableInput)(inp, "wTableInput").ClearLoadTable()
     Return inp
   End Function
 

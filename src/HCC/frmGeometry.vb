@@ -198,7 +198,7 @@ Public Class frmGeometry
     End Sub
 
     '###>>>>>> Form
-    Private Sub frmListView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmGeometry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '### Settings
         With Me
@@ -259,7 +259,7 @@ Public Class frmGeometry
     End Sub
 
 
-    Private Sub frmListView_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmGeometry_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         '### Close with Ablagen
         If Not _DoClose Then
             '### unload canceln

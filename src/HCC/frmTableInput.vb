@@ -121,7 +121,7 @@ Public Class frmTableInput
     ''' row 0 first so it stays valid while rows 1 and up are removed; any error the grid raises
     ''' there is ignored.
     ''' </summary>
-    Public Sub ClearLoadTableXXX()
+    Public Sub ClearLoadTable()
         If _DataElement.Loads.Count = 0 Then _DataElement.Loads.Add(New LoadCase)
         Try
             DataGrid_LoadTable.CurrentCell = New DataGridCell(0, 0)
