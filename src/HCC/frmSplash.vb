@@ -206,23 +206,23 @@ Public Class frmSplash
             End Select
 
             bm2 = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(Application.ProductName & ".DALNONO logo.bmp"))
-            mGraphic = System.Drawing.Graphics.FromImage(CType(mBitMap, System.Drawing.Image))
+            mGraphic = System.Drawing.Graphics.FromImage(mBitMap)
             mDrawAttribut = New System.Drawing.Imaging.ImageAttributes
             Scale = 0.64
             ' The logo's top-left pixel colour is drawn as transparent.
-            mDrawAttribut.SetColorKey(CType(bm2.GetPixel(0, 0), System.Drawing.Color), CType(bm2.GetPixel(0, 0), System.Drawing.Color))
+            mDrawAttribut.SetColorKey(bm2.GetPixel(0, 0), bm2.GetPixel(0, 0))
 
             ' The logo is scaled to 64 % and placed 20 px from the left and 40 px above the
             ' bottom. For a 250x100 logo this gives 160x64 at y = height - 104.
             r1 = New Rectangle(20, CInt(mBitMap.Height - bm2.Height * Scale - 40), CInt(bm2.Width * Scale), CInt(bm2.Height * Scale))
-            mGraphic.DrawImage(CType(bm2, System.Drawing.Image), r1, 0, 0, bm2.Width, bm2.Height, GraphicsUnit.Pixel, mDrawAttribut)
+            mGraphic.DrawImage(bm2, r1, 0, 0, bm2.Width, bm2.Height, GraphicsUnit.Pixel, mDrawAttribut)
             ' The graphics object is released before the bitmap is handed to the picture box.
             mGraphic.Dispose()
             mDrawAttribut.Dispose()
             bm2.Dispose()
 
             Dim mOldImage As System.Drawing.Image = .Image
-            .Image = CType(mBitMap, System.Drawing.Image)
+            .Image = mBitMap
             If mOldImage IsNot Nothing Then
                 mOldImage.Dispose()
             End If
