@@ -80,7 +80,7 @@ Namespace HCC
   Private _End_Myq As Double
   Private _KoSta As Integer = 1
   Private _Bolzen_Typ As Integer = 0
-  Private _Bolzen_Name As String
+  Private _Bolzen_Name As String = String.Empty
   Private _Bew_Zug As Integer = 0
   Private _Bew_Quer As Integer = 0
   Private _Bew_Typ As Integer = 0
@@ -470,9 +470,9 @@ Namespace HCC
     End Get
     Set(ByVal Value As eNorm)
       Dim tmpLoads As LoadBasis = Nothing
-      ' Loads carry over only when the norm actually changes and a table already exists. In every
-      ' other case the Select below installs a fresh table, and any earlier content is not copied.
-      If _Norm <> Value And Not _Loads Is Nothing Then tmpLoads = CType(_Loads, LoadBasis)
+      ' Loads carry over whenever a table already exists. Without one the Select below installs a
+      ' fresh table.
+      If Not _Loads Is Nothing Then tmpLoads = CType(_Loads, LoadBasis)
       _Norm = Value
       ' DIN and EC2_GER share the German load table type, and only EC2_ITA gets the Italian one. A
       ' norm added to eNorm needs a case here, in SetXMLValues and in the constructor choice
