@@ -86,13 +86,13 @@ Namespace HCC
 		End Sub
 
 		'Kopiert die Liste 
-		Public Function Clone() As TSF_GQ
+		Public Function Clone() As TSFList
 			Dim Stream As New System.IO.MemoryStream
 			Dim Bf As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
 			Bf.Serialize(Stream, Me)
 			Stream.Seek(0, IO.SeekOrigin.Begin)
 
-			Clone = CType(Bf.Deserialize(Stream), TSF_GQ)
+			Clone = CType(Bf.Deserialize(Stream), TSFList)
 			Stream.Close()
 		End Function
 
