@@ -48,6 +48,7 @@ Partial Public Class frmMessage
     ' Column 0 holds the message text and column 1 the ID.
     ListView1.Columns.Add("", 1000, HorizontalAlignment.Left)
     ListView1.Columns.Add("ID", 50, HorizontalAlignment.Center)
+    SetLanguage()
 
     RefreshListView()
   End Sub
