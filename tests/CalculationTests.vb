@@ -157,7 +157,8 @@ Public Class CalculationTests
              IO.File.WriteAllText(SolverFile("status-end"), t(1).PadRight(10) & vbLf & "X" & vbLf & "1 45 x" & vbLf & "3 80 x" & vbLf &
                                   "X" & vbLf & "1 60 x" & vbLf & "3 95 x" & vbLf, enc)
              Dim G As String = "[Lastfall]" & vbLf & "Lastfall" & vbLf & "[Kräfte in den Ankern]" & vbLf & "1: {0}" & vbLf & "2: {1}" & vbLf
-             IO.File.WriteAllText(SolverFile("Geom_mon"), "[Ankerbezeichnung]" & vbLf & t(0).PadRight(10) & vbLf & String.Format(G, -12000, 8000), enc)
+             ' A blank line before the first section is skipped.
+             IO.File.WriteAllText(SolverFile("Geom_mon"), vbLf & "[Ankerbezeichnung]" & vbLf & t(0).PadRight(10) & vbLf & String.Format(G, -12000, 8000), enc)
              IO.File.WriteAllText(SolverFile("Geom_end"), "[Ankerbezeichnung]" & vbLf & t(1).PadRight(10) & vbLf & String.Format(G, 1000, 2000) & String.Format(G, 15000, -3000), enc)
              IO.File.WriteAllText(SolverFile("Out_mon"), "Bolt " & t(0) & vbLf & "LoadCase 1" & vbLf, enc)
              IO.File.WriteAllText(SolverFile("Out_end"), "Bolt " & t(1) & vbLf & "LoadCase 1" & vbLf & "LoadCase 2" & vbLf, enc)
@@ -172,6 +173,10 @@ Public Class CalculationTests
              Assert.Equal("-12 M 1 15 E 2", String.Join(" ", c.MinAnchorFores.Value, c.MinAnchorFores.Caption, c.MaxAnchorFores.Value, c.MaxAnchorFores.Caption))
              Assert.Equal(2001, c.msgList.Warning(0).ID)
            Next
+           ' A check whose value ends its line fails the bolt too.
+           IO.File.WriteAllText(SolverFile("status-end"), "HAB H16".PadRight(10) & vbLf & "X" & vbLf & "1 150" & vbLf & "0 Betonquerschnitt = JA" & vbLf, Text.Encoding.Default)
+           c.Status_END.Load(SolverFile("status-end"))
+           Assert.False(c.Status_END(0).SumStatus)
          End Sub)
   End Sub
 

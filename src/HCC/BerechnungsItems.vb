@@ -677,7 +677,7 @@ Public Class Status
                                 LoadCase_Status.Status(LoadCase_nr) = Convert.ToInt32(LineString.Substring(5, 5))
                             Else
                                 SingleLine = SingleLine.Substring(SingleLine.IndexOf(" "c)).Trim
-                                LoadCase_Status.Status(LoadCase_nr) = Convert.ToInt32(SingleLine.Substring(0, SingleLine.IndexOf(" "c)))
+                                LoadCase_Status.Status(LoadCase_nr) = Convert.ToInt32(SingleLine.Split(" "c)(0))
                             End If
                         ElseIf LoadCase_nr = -1 Then
                             SingleLine = CType(SingleLine.Substring(SingleLine.IndexOf("="c) + 1), String).Trim

@@ -468,11 +468,12 @@ Namespace HCC
 					Case "[Kräfte in den Ankern]"
 						PL = Nothing : DL = LoadCase_G.AnchorForce
 					Case Else
-						' Lines before any section header have neither list set. A blank line
-						' inside a section still adds an entry: (0,0) for points and 0 for values.
+						' Lines before any section header have neither list set and are skipped. A
+						' blank line inside a section still adds an entry: (0,0) for points and 0
+						' for values.
 						If PL Is Nothing = False Then
 							PL.Add(GetPoint(InString))
-						Else
+						ElseIf Not DL Is Nothing Then
 							DL.Add(GetDouble(InString))
 						End If
 				End Select
