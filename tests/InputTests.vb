@@ -181,8 +181,32 @@ Public Class InputTests
            ' L1+L3 names no row; L1/L2 divides the zero shear forces by zero
            Assert.Contains(Shown, Function(s) s.EndsWith("""L1+L3"""))
            Assert.Contains(Shown, Function(s) s.EndsWith("""0/0"""))
+           Assert.Contains(Shown, Function(s) s.EndsWith("""L1/L2"""))
            Assert.Equal(1, loads.Count)
            Assert.Equal(19.5, loads(0).N, 6)
+           ' Reopened with ten rows: "L12" names none, "L10" is the tenth and not "L1" and "0", a
+           ' space may stand in a label, and the stored formula is dragged below the new ones.
+           OnDialog = Function(d)
+                        Dim w2 As frmLoadCaseWizard_2 = TryCast(d, frmLoadCaseWizard_2)
+                        If handled.Contains(d) OrElse w2 Is Nothing Then Return False
+                        handled.Add(d)
+                        Dim wz As LoadCombi_Wizard_2 = Field(Of LoadCombi_Wizard_2)(w2, "_Wizard")
+                        For i As Integer = 3 To 10 : w2.Btn_AddRow.PerformClick() : Next
+                        wz.Loads.Item(9).N = 7
+                        For Each formula As String In {"L12", "L10", "L 2"}
+                          w2.TextBox_Combi.Text = formula
+                          w2.Btn_Insert.PerformClick()
+                        Next
+                        GetType(frmLoadCaseWizard_2).GetField("_SelectedIndex", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(w2, 0)
+                        Dim p As Point = w2.ListBox1.PointToScreen(w2.ListBox1.GetItemRectangle(2).Location + New Size(2, 2))
+                        Invoke(w2, "ListBox1_DragDrop", w2.ListBox1, New DragEventArgs(New DataObject(w2.ListBox1.Items(0)), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move))
+                        w2.Btn_OK.PerformClick()
+                        If w2.Visible Then w2.Btn_Cancel.PerformClick()
+                        Return False
+                      End Function
+           tab.Btn_Wizard.PerformClick()
+           Assert.Contains(Shown.First(Function(s) s.EndsWith("""L1+L3""")).Replace("L1+L3", "L12"), Shown)
+           Assert.Equal({7.0, 19.5, 4.0}, Enumerable.Range(0, loads.Count).Select(Function(i) loads(i).N))
          End Sub)
   End Sub
 

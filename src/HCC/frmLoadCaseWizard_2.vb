@@ -279,9 +279,10 @@ Public Class frmLoadCaseWizard_2
         Dim Help As String = Formula
 
         For i As Integer = 0 To _Wizard.Loads.Count - 1
-            ' Every known label is replaced, so any "L" left over refers to a row that does not
-            ' exist. Example: with 2 rows, "L1+L3" becomes "1+L3" and is rejected.
-            Help = Help.Replace("L" & (i + 1).ToString, "1")
+            ' Every known label is replaced as a whole (L1 is not taken out of L12), so any "L" left
+            ' over refers to a row that does not exist. Example: with 2 rows, "L1+L3" becomes "1+L3"
+            ' and is rejected.
+            Help = System.Text.RegularExpressions.Regex.Replace(Help, "L" & (i + 1).ToString & "(?!\d)", "1")
         Next
 
         If Help.IndexOf("L") >= 0 Then
@@ -296,7 +297,7 @@ Public Class frmLoadCaseWizard_2
         Help = Formula
 
         For i As Integer = 0 To _Wizard.Loads.Count - 1
-            Help = Help.Replace("L" & (i + 1).ToString, "1")
+            Help = System.Text.RegularExpressions.Regex.Replace(Help, "L" & (i + 1).ToString & "(?!\d)", "1")
         Next
 
         ' Each load is evaluated as 1, so this checks only that the expression parses, not what it
@@ -331,12 +332,12 @@ Public Class frmLoadCaseWizard_2
             ' becomes "1.35*10+1.5*4" = 19.5 for N.
             For i As Integer = 0 To _Wizard.TSF.Count - 1
 
-                Dim Formula As String = _Wizard.TSF(i).ToString
+                Dim Formula As String = _Wizard.TSF(i).ToString.Replace(" ", "")
 
                 For j As Integer = 0 To _Wizard.Loads.Count - 1
                     ' Double.ToString uses the current culture, so the decimal separator in the
                     ' formula follows that culture.
-                    Formula = Formula.Replace("L" & (j + 1).ToString, _Wizard.Loads(j).N.ToString)
+                    Formula = System.Text.RegularExpressions.Regex.Replace(Formula, "L" & (j + 1).ToString & "(?!\d)", _Wizard.Loads(j).N.ToString)
                 Next
 
                 HDFrame.ADFormularParser.Obj.Formular = Formula
@@ -347,10 +348,10 @@ Public Class frmLoadCaseWizard_2
                     Throw New ArgumentException(String.Format(_msgtxt(0) & " : ""{0}""", _Wizard.TSF(i).ToString))
                 End If
 
-                Formula = _Wizard.TSF(i).ToString
+                Formula = _Wizard.TSF(i).ToString.Replace(" ", "")
 
                 For j As Integer = 0 To _Wizard.Loads.Count - 1
-                    Formula = Formula.Replace("L" & (j + 1).ToString, _Wizard.Loads(j).Vx.ToString)
+                    Formula = System.Text.RegularExpressions.Regex.Replace(Formula, "L" & (j + 1).ToString & "(?!\d)", _Wizard.Loads(j).Vx.ToString)
                 Next
 
                 HDFrame.ADFormularParser.Obj.Formular = Formula
@@ -361,10 +362,10 @@ Public Class frmLoadCaseWizard_2
                     Throw New ArgumentException(String.Format(_msgtxt(0) & " : ""{0}""", _Wizard.TSF(i).ToString))
                 End If
 
-                Formula = _Wizard.TSF(i).ToString
+                Formula = _Wizard.TSF(i).ToString.Replace(" ", "")
 
                 For j As Integer = 0 To _Wizard.Loads.Count - 1
-                    Formula = Formula.Replace("L" & (j + 1).ToString, _Wizard.Loads(j).Vy.ToString)
+                    Formula = System.Text.RegularExpressions.Regex.Replace(Formula, "L" & (j + 1).ToString & "(?!\d)", _Wizard.Loads(j).Vy.ToString)
                 Next
 
                 HDFrame.ADFormularParser.Obj.Formular = Formula
@@ -375,10 +376,10 @@ Public Class frmLoadCaseWizard_2
                     Throw New ArgumentException(String.Format(_msgtxt(0) & " : ""{0}""", _Wizard.TSF(i).ToString))
                 End If
 
-                Formula = _Wizard.TSF(i).ToString
+                Formula = _Wizard.TSF(i).ToString.Replace(" ", "")
 
                 For j As Integer = 0 To _Wizard.Loads.Count - 1
-                    Formula = Formula.Replace("L" & (j + 1).ToString, _Wizard.Loads(j).Mx.ToString)
+                    Formula = System.Text.RegularExpressions.Regex.Replace(Formula, "L" & (j + 1).ToString & "(?!\d)", _Wizard.Loads(j).Mx.ToString)
                 Next
 
                 HDFrame.ADFormularParser.Obj.Formular = Formula
@@ -389,10 +390,10 @@ Public Class frmLoadCaseWizard_2
                     Throw New ArgumentException(String.Format(_msgtxt(0) & " : ""{0}""", _Wizard.TSF(i).ToString))
                 End If
 
-                Formula = _Wizard.TSF(i).ToString
+                Formula = _Wizard.TSF(i).ToString.Replace(" ", "")
 
                 For j As Integer = 0 To _Wizard.Loads.Count - 1
-                    Formula = Formula.Replace("L" & (j + 1).ToString, _Wizard.Loads(j).My.ToString)
+                    Formula = System.Text.RegularExpressions.Regex.Replace(Formula, "L" & (j + 1).ToString & "(?!\d)", _Wizard.Loads(j).My.ToString)
                 Next
 
                 HDFrame.ADFormularParser.Obj.Formular = Formula
@@ -406,6 +407,7 @@ Public Class frmLoadCaseWizard_2
             Next
             Return True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, _Language.ErrorStr, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
 
@@ -628,7 +630,7 @@ Public Class frmLoadCaseWizard_2
 
 
         For i As Integer = 0 To _Wizard.TSF.Count - 1
-            ListBox1.Items.Add(_Wizard.TSF(i).ToString)
+            ListBox1.Items.Add(New ListBoxItem(_Wizard.TSF(i).ToString))
         Next
 
     End Sub
